@@ -340,7 +340,7 @@ Public Class frmMain
 
 		Dim strHandle As String = strData(0)
 		If (IsNumeric("&H" & strHandle) = False) Then Return -3
-		strHandle = CLng(strHandle).ToString
+		strHandle = CLng("&H" & strHandle).ToString
 		If (getWindowTitle(New IntPtr(CLng(strHandle))) <> "SCP") Then Return -3
 		lstLicense(0).lngRequest = 0 : lstLicense(1).lngRequest = 0 : lstLicense(2).lngRequest = 0
 		Dim blnRequest As Boolean = False

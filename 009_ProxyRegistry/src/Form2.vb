@@ -32,4 +32,48 @@ Public Class Form2
             e.Handled = True
         End If
     End Sub
+
+    ' Group 1 is kept where ProxySettingsForm keeps its proxy (host, scheme, excludedHosts,
+    ' autoConfigUrl); group 2 in the optional username, password, domain and description values.
+    Private Sub LoadProxySettings()
+        ClsFunc.KeyPath = Options.MyHizokuIni
+        With Proxy_status
+            ClsFunc.LoadSettings(.IsEnabled, .Host, .Scheme, .ExcludedHosts, .AutoConfigUrl, .AutoDetect, _
+                                 .Username, .Password, .Domain, .Description, .Mode)
+            ChkProxyUse.Checked = .IsEnabled
+            TxtAddress.Text = .Host
+            TxtPort.Text = .Scheme
+            TxtUserName.Text = .ExcludedHosts
+            TxtPassword.Text = .AutoConfigUrl
+            TxtAddress2.Text = .Username
+            TxtPort2.Text = .Password
+            TxtUserName2.Text = .Domain
+            TxtPassword2.Text = .Description
+        End With
+        ChkProxyUse_CheckedChanged(ChkProxyUse, EventArgs.Empty)
+    End Sub
+
+    Private Sub BtnSave_Click(ByVal sender As Object, ByVal e As EventArgs)
+        If ChkProxyUse.Checked Then
+            Dim MyError As String = ""
+            If Trim(TxtAddress.Text) = "" Then
+                MyError = LblAddress.Text
+            ElseIf Trim(TxtPort.Text) = "" Then
+                MyError = LblPort.Text
+            End If
+            If MyError <> "" Then
+                MessageBox.Show(MyError & AppResources.velvimexDspError, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Exit Sub
+            End If
+        End If
+
+        ClsFunc.SaveSettings(ChkProxyUse.Checked, TxtAddress.Text, TxtPort.Text, TxtUserName.Text, TxtPassword.Text, Proxy_status.AutoDetect, _
+                             TxtAddress2.Text, TxtPort2.Text, TxtUserName2.Text, TxtPassword2.Text)
+        MessageBox.Show(AppResources.velvimexDspProxyReStoreSucsess, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+    End Sub
+
+    Private Sub ChkProxyUse_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+        GrpProxy1.Enabled = ChkProxyUse.Checked
+        GrpProxy2.Enabled = ChkProxyUse.Checked
+    End Sub
 End Class

@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Security.AccessControl
+Imports System.Runtime.InteropServices
 
 Module basStandard
     Private Declare Function GetScrollRange Lib "user32.dll" (ByVal hWnd As IntPtr, ByVal nBar As Integer, ByRef lpMinPos As Integer, ByRef lpMaxPos As Integer) As Boolean
@@ -11,6 +12,9 @@ Module basStandard
     Private Declare Function TerminateProcess Lib "KERNEL32.DLL" (ByVal hProcess As Integer, ByVal uExitCode As Integer) As Integer
     Private Declare Function WritePrivateProfileString Lib "KERNEL32.DLL" Alias "WritePrivateProfileStringA" (ByVal lpAppName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
     Private Declare Function GetPrivateProfileString Lib "KERNEL32.DLL" Alias "GetPrivateProfileStringA" (ByVal lpAppName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
+    Private Declare Function WritePrivateProfileStringLP Lib "KERNEL32.DLL" Alias "WritePrivateProfileStringA" (<MarshalAs(UnmanagedType.LPStr)> ByVal lpAppName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpKeyName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpString As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpFileName As String) As Integer
+    Private Declare Function GetPrivateProfileSectionNames Lib "KERNEL32.DLL" Alias "GetPrivateProfileSectionNamesA" (ByVal lpszReturnBuffer As Byte(), ByVal nSize As Integer, ByVal lpFileName As String) As Integer
+    Private Declare Function GetPrivateProfileSection Lib "KERNEL32.DLL" Alias "GetPrivateProfileSectionA" (ByVal lpAppName As String, ByVal lpReturnedString As Byte(), ByVal nSize As Integer, ByVal lpFileName As String) As Integer
     Private Const SYNCHRONIZE As Integer = 1048576
     Private Const PROCESS_TERMINATE As Integer = 1
 
@@ -21,7 +25,29 @@ Module basStandard
         strGetIniParameter = Left(sTmp, InStr(sTmp, vbNullChar) - 1)
     End Function
     Public Function blnWriteIniParameter(Filename As String, ApName As String, KeyName As String, Param As String) As Boolean
+        ' Nothing (delete the section or the key) goes through the LPStr form: Mono's marshalling
+        ' of Declare strings fails on Nothing.
+        If KeyName Is Nothing Or Param Is Nothing Then Return CBool(WritePrivateProfileStringLP(ApName, KeyName, Param, Filename))
         blnWriteIniParameter = CBool(WritePrivateProfileString(ApName, KeyName, Param, Filename))
+    End Function
+    Public Function getSectionListIniParameter(Filename As String) As String()
+        Dim byBuf(32767) As Byte
+        Dim lngLen As Integer = GetPrivateProfileSectionNames(byBuf, byBuf.Length, Filename)
+        getSectionListIniParameter = splitNullList(byBuf, lngLen)
+    End Function
+    Public Function getSectionItemListIniParameter(Filename As String, ApName As String) As String()
+        Dim byBuf(32767) As Byte
+        Dim lngLen As Integer = GetPrivateProfileSection(ApName, byBuf, byBuf.Length, Filename)
+        Dim strItems() As String = splitNullList(byBuf, lngLen)
+        ' Each line is "key=value"; only the key is listed.
+        For i As Integer = 0 To UBound(strItems)
+            strItems(i) = Split(strItems(i), "=")(0)
+        Next
+        getSectionItemListIniParameter = strItems
+    End Function
+    Private Function splitNullList(byBuf As Byte(), lngLen As Integer) As String()
+        Dim strTmp As String = System.Text.Encoding.Default.GetString(byBuf, 0, Math.Max(lngLen, 0))
+        splitNullList = strTmp.Split(New Char() {vbNullChar}, StringSplitOptions.RemoveEmptyEntries)
     End Function
     Public Function getScrollPosition(hWnd As IntPtr) As Integer
         getScrollPosition = GetScrollPos(hWnd, SBS_VERT)
@@ -132,6 +158,27 @@ Module basStandard
             downFolderAcLevel = True
         Catch ex As Exception
             downFolderAcLevel = False
+        End Try
+    End Function
+
+    Public Function downFileAcLevel(strPath As String) As Boolean
+        If File.Exists(strPath) = False Then
+            downFileAcLevel = True
+            Exit Function
+        End If
+        Dim fileInfo As FileInfo = New FileInfo(strPath)
+        fileInfo.Attributes = fileInfo.Attributes And Not FileAttributes.ReadOnly
+
+        Try
+            Dim fileSecurity As FileSecurity = fileInfo.GetAccessControl()
+            fileSecurity.AddAccessRule(New FileSystemAccessRule("Users", FileSystemRights.Modify, AccessControlType.Allow))
+            fileInfo.SetAccessControl(fileSecurity)
+
+            System.Windows.Forms.Application.DoEvents()
+
+            downFileAcLevel = True
+        Catch ex As Exception
+            downFileAcLevel = False
         End Try
     End Function
 

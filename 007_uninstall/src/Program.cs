@@ -1,0 +1,77 @@
+using System;
+using System.IO;
+using Microsoft.VisualBasic;
+using Microsoft.Win32;
+
+namespace uninstall;
+
+/// <summary>
+/// uninstall.exe [/silent] "&lt;folder&gt;\install.txt" | /Remove: removes what setup recorded in
+/// install.txt. Exit code 0 when done, 1 when install.txt is missing, 2 when its path does not
+/// match the folder it lies in.
+/// </summary>
+internal static class Program
+{
+    [STAThread]
+    private static int Main(string[] args)
+    {
+        bool blnSilent = false;
+        string strTxt = "";
+        foreach (string strArg in args)
+        {
+            if (string.Equals(strArg, "/silent", StringComparison.OrdinalIgnoreCase)) blnSilent = true;
+            else if (string.Equals(strArg, "/Remove", StringComparison.OrdinalIgnoreCase)) strTxt = AppDomain.CurrentDomain.BaseDirectory + "install.txt";
+            else if (!strArg.StartsWith("/")) strTxt = strArg;
+        }
+        if (strTxt == "" || !File.Exists(strTxt)) return Finish(blnSilent, 1);
+
+        string strPath = Ini(strTxt, "install", "path");
+        string strFolder = strTxt.Substring(0, strTxt.Length - "install.txt".Length);
+        if (strPath == "" || !string.Equals(strPath.Replace('\\', '/').TrimEnd('/'), strFolder.Replace('\\', '/').TrimEnd('/'), StringComparison.OrdinalIgnoreCase))
+            return Finish(blnSilent, 2);
+
+        foreach (string strSection in new[] { "shortcut", "shortcut2" })
+            foreach (string strKey in new[] { "program", "desktop", "startup" })
+                DeleteFile(Ini(strTxt, strSection, strKey));
+
+        foreach (string strKey in new[] { "ext", "type" })
+        {
+            string strName = Ini(strTxt, "association", strKey);
+            if (strName != "") Registry.ClassesRoot.DeleteSubKeyTree(strName, false);
+        }
+        string strReg = Ini(strTxt, "registry", "key");
+        if (strReg != "") Registry.LocalMachine.DeleteSubKeyTree(@"SOFTWARE\Wow6432Node\Microsoft\Windows\CurrentVersion\Uninstall\" + strReg, false);
+
+        for (int i = 0; i <= 9; i++)
+        {
+            string strNo = i == 0 ? "" : i.ToString();
+            DeleteFile(Rooted(strPath, Ini(strTxt, "install", "files" + strNo)));
+            string strDir = Rooted(strPath, Ini(strTxt, "install", "folder" + strNo));
+            if (strDir != "" && Directory.Exists(strDir)) Directory.Delete(strDir, true);
+        }
+        if (Directory.Exists(strPath)) Directory.Delete(strPath, true);
+        return Finish(blnSilent, 0);
+    }
+
+    private static string Ini(string strFile, string strSection, string strKey)
+    {
+        return basDefine.strGetIniParameter(ref strFile, ref strSection, ref strKey);
+    }
+
+    private static string Rooted(string strPath, string strName)
+    {
+        if (strName == "" || Path.IsPathRooted(strName)) return strName;
+        return strPath + strName;
+    }
+
+    private static void DeleteFile(string strFile)
+    {
+        if (strFile != "" && File.Exists(strFile)) File.Delete(strFile);
+    }
+
+    private static int Finish(bool blnSilent, int intCode)
+    {
+        if (!blnSilent) Interaction.MsgBox(intCode == 0 ? "uninstall completed" : "uninstall failed (" + intCode + ")", MsgBoxStyle.Information, "uninstall");
+        return intCode;
+    }
+}

@@ -17,6 +17,16 @@
 
 /* ---------- INI files ---------- */
 
+/*
+ * Mono hands a Declare's string to native code as a UTF-8 buffer and reads it back with as many
+ * bytes as the string had characters, which cuts a multi-byte character in two. Once a string
+ * argument has been used, its bytes above 127 are turned into '?' so that the read-back stays
+ * whole; the programs do not use these arguments after the call.
+ */
+static void done_with(const char *s) {
+    if (s) for (char *c = (char *)s; *c; c++) if ((unsigned char)*c > 127) *c = '?';
+}
+
 typedef struct { char **line; int n; } Lines;
 
 static char *unixpath(const char *p) {
@@ -136,6 +146,7 @@ int GetPrivateProfileStringA(const char *app, const char *key, const char *def, 
     for (int i = 0; i < n; i++) free(list[i]);
     free(list);
     release(&l);
+    done_with(app); done_with(key); done_with(def); done_with(file);
     return ret;
 }
 
@@ -163,11 +174,15 @@ static int list_lines(const char *app, char *buf, int size, const char *file) {
 }
 
 int GetPrivateProfileSectionNamesA(char *buf, int size, const char *file) {
-    return list_lines(NULL, buf, size, file);
+    int ret = list_lines(NULL, buf, size, file);
+    done_with(file);
+    return ret;
 }
 
 int GetPrivateProfileSectionA(const char *app, char *buf, int size, const char *file) {
-    return app ? list_lines(app, buf, size, file) : 0;
+    int ret = app ? list_lines(app, buf, size, file) : 0;
+    done_with(app); done_with(file);
+    return ret;
 }
 
 int WritePrivateProfileStringA(const char *app, const char *key, const char *value, const char *file) {
@@ -186,7 +201,7 @@ int WritePrivateProfileStringA(const char *app, const char *key, const char *val
     char *path = unixpath(file);
     FILE *f = fopen(path, "wb");
     free(path);
-    if (!f) { release(&l); return 0; }
+    if (!f) { release(&l); done_with(app); done_with(key); done_with(value); done_with(file); return 0; }
     for (int i = 0; i < l.n; i++) {
         if (start >= 0 && !key && i >= start && i < end) continue;   /* section deleted */
         if (i == found) {                                              /* key replaced or deleted */
@@ -199,6 +214,7 @@ int WritePrivateProfileStringA(const char *app, const char *key, const char *val
     if (start < 0 && key && value) fprintf(f, "[%s]\r\n%s=%s\r\n", app, key, value);
     fclose(f);
     release(&l);
+    done_with(app); done_with(key); done_with(value); done_with(file);
     return 1;
 }
 

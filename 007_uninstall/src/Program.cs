@@ -21,7 +21,7 @@ internal static class Program
         {
             if (string.Equals(strArg, "/silent", StringComparison.OrdinalIgnoreCase)) blnSilent = true;
             else if (string.Equals(strArg, "/Remove", StringComparison.OrdinalIgnoreCase)) strTxt = AppDomain.CurrentDomain.BaseDirectory + "install.txt";
-            else if (!strArg.StartsWith("/")) strTxt = strArg;
+            else strTxt = strArg;
         }
         if (strTxt == "" || !File.Exists(strTxt)) return Finish(blnSilent, 1);
 
@@ -45,7 +45,8 @@ internal static class Program
         for (int i = 0; i <= 9; i++)
         {
             string strNo = i == 0 ? "" : i.ToString();
-            DeleteFile(Rooted(strPath, Ini(strTxt, "install", "files" + strNo)));
+            foreach (string strFile in Ini(strTxt, "install", "files" + strNo).Split(','))
+                DeleteFile(Rooted(strPath, strFile.Trim()));
             string strDir = Rooted(strPath, Ini(strTxt, "install", "folder" + strNo));
             if (strDir != "" && Directory.Exists(strDir)) Directory.Delete(strDir, true);
         }

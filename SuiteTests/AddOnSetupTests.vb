@@ -19,7 +19,9 @@ Public Class AddOnSetupTests
         MakePackage(Path.Combine(data, "SCP_S.~xe"), "mkdir -p Add-Ons/GDL SCP_Library_" & version & " && echo > Add-Ons/GDL/SCPlicense" & version & ".gdx")
         MakePackage(Path.Combine(data, "SCP_A.~xe"), "mkdir -p SCP && echo > SCP/SCP.apx && echo > basic.txt")
         MakePackage(Path.Combine(data, "SCP_G.~xe"), "true")
-        ' The folder that the relative path C:\ reaches from the CAD folder.
+        ' The launcher step changes to the local application data folder; C:\ is reached as a
+        ' folder relative to the CAD folder.
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData))
         Directory.CreateDirectory(Path.Combine(cad, "Add-Ons"))
         Directory.CreateDirectory(Path.Combine(cad, "C:"))
     End Sub

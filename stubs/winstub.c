@@ -121,37 +121,9 @@ static int copy_string(const char *s, char *buf, int size) {
     return len;
 }
 
-int GetPrivateProfileStringA(const char *app, const char *key, const char *def, char *buf, int size, const char *file) {
-    Lines l = load(file);
-    char name[8192], k[8192], v[8192];
-    char **list = NULL;
-    int n = 0, in = 0, ret = -1;
-    for (int i = 0; i < l.n && ret < 0; i++) {
-        if (section_of(l.line[i], name, sizeof name)) {
-            in = app && strcasecmp(name, app) == 0;
-            if (!app) { list = realloc(list, sizeof(char *) * (n + 1)); list[n++] = strdup(name); }
-        } else if (in && key_of(l.line[i], k, v, sizeof k)) {
-            if (!key) { list = realloc(list, sizeof(char *) * (n + 1)); list[n++] = strdup(k); }
-            else if (strcasecmp(k, key) == 0) ret = copy_string(v, buf, size);
-        }
-    }
-    if (!app || !key) ret = copy_list(list, n, buf, size);
-    else if (ret < 0) {
-        char d[8192];
-        snprintf(d, sizeof d, "%s", def ? def : "");
-        size_t dl = strlen(d);
-        while (dl > 0 && d[dl - 1] == ' ') d[--dl] = 0;
-        ret = copy_string(d, buf, size);
-    }
-    for (int i = 0; i < n; i++) free(list[i]);
-    free(list);
-    release(&l);
-    done_with(app); done_with(key); done_with(def); done_with(file);
-    return ret;
-}
-
-/* Section names, or the "key=value" lines of one section, each NUL-ended, with a final NUL. */
-static int list_lines(const char *app, char *buf, int size, const char *file) {
+/* Section names (app NULL), or the keys of one section, as "key=value" lines when values is set,
+ * each NUL-ended, with a final NUL. */
+static int list_lines(const char *app, int values, char *buf, int size, const char *file) {
     Lines l = load(file);
     char name[8192], k[8192], v[8192], **list = NULL;
     int n = 0, in = 0;
@@ -162,7 +134,7 @@ static int list_lines(const char *app, char *buf, int size, const char *file) {
             if (!app) item = strdup(name);
         } else if (in && key_of(l.line[i], k, v, sizeof k)) {
             item = malloc(strlen(k) + strlen(v) + 2);
-            sprintf(item, "%s=%s", k, v);
+            sprintf(item, values ? "%s=%s" : "%s", k, v);
         }
         if (item) { list = realloc(list, sizeof(char *) * (n + 1)); list[n++] = item; }
     }
@@ -173,14 +145,38 @@ static int list_lines(const char *app, char *buf, int size, const char *file) {
     return ret;
 }
 
+int GetPrivateProfileStringA(const char *app, const char *key, const char *def, char *buf, int size, const char *file) {
+    int ret = -1;
+    if (!app || !key) ret = list_lines(app, 0, buf, size, file);
+    else {
+        Lines l = load(file);
+        char name[8192], k[8192], v[8192];
+        int in = 0;
+        for (int i = 0; i < l.n && ret < 0; i++) {
+            if (section_of(l.line[i], name, sizeof name)) in = strcasecmp(name, app) == 0;
+            else if (in && key_of(l.line[i], k, v, sizeof k) && strcasecmp(k, key) == 0) ret = copy_string(v, buf, size);
+        }
+        release(&l);
+    }
+    if (ret < 0) {
+        char d[8192];
+        snprintf(d, sizeof d, "%s", def ? def : "");
+        size_t dl = strlen(d);
+        while (dl > 0 && d[dl - 1] == ' ') d[--dl] = 0;
+        ret = copy_string(d, buf, size);
+    }
+    done_with(app); done_with(key); done_with(def); done_with(file);
+    return ret;
+}
+
 int GetPrivateProfileSectionNamesA(char *buf, int size, const char *file) {
-    int ret = list_lines(NULL, buf, size, file);
+    int ret = list_lines(NULL, 1, buf, size, file);
     done_with(file);
     return ret;
 }
 
 int GetPrivateProfileSectionA(const char *app, char *buf, int size, const char *file) {
-    int ret = app ? list_lines(app, buf, size, file) : 0;
+    int ret = app ? list_lines(app, 1, buf, size, file) : 0;
     done_with(app); done_with(file);
     return ret;
 }

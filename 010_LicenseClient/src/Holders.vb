@@ -134,12 +134,11 @@ Friend Class D
         ggc = 0
     End Enum
 
-    Private ReadOnly mode As aq
     Friend xa As String = ""
     Friend xb As String = ""
 
+    ' ggc is the only encoding there is, so the mode chooses nothing.
     Friend Sub New(ByVal mode As aq)
-        Me.mode = mode
     End Sub
 
     ' bytes to text

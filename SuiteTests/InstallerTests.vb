@@ -17,14 +17,19 @@ Public Class InstallerTests
     End Function
 
     <Fact>
-    Public Sub SilentInstall()
+    Public Sub SilentInstallOverAPreviousInstall()
         CopyPrograms(folder, "installer", "setup", "uninstall")
-        MakePackage(Path.Combine(folder, "data", "pack.exe"), "mkdir -p App && echo app > App/app.exe")
+        ' The previous install lists old.dll; the package notes whether it was still there.
+        Directory.CreateDirectory(app)
+        File.WriteAllText(Path.Combine(app, "old.dll"), "")
+        File.WriteAllLines(Path.Combine(app, "install.txt"), {"[install]", "path=" & target & "\App\", "files=old.dll"})
+        MakePackage(Path.Combine(folder, "data", "pack.exe"), "ls App > seen.txt; mkdir -p App && echo app > App/app.exe")
         File.WriteAllLines(Path.Combine(folder, "setup.ini"), {"[system]", "admin=TRUE", "folder=App", "path=" & target, "build=20240101",
                                                                "[exist]", "file=app.exe", "[uninstall]", "name=SilentApp", "RegKey=SuiteSilent"})
         Assert.Equal(0, Run(Path.Combine(folder, "installer.exe"), "/SILENT"))
         Assert.True(File.Exists(Path.Combine(app, "app.exe")))
         Assert.Contains("exist=" & target & "\App\app.exe", File.ReadAllLines(Path.Combine(app, "install.txt")))
+        Assert.Equal({"install.txt"}, File.ReadAllLines(Path.Combine(target, "seen.txt")))
     End Sub
 
     <Fact>

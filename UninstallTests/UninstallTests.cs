@@ -18,10 +18,11 @@ public class UninstallTests
     }
 
     [Fact]
-    public void UninstallRemovesWhatSetupRecorded()
+    public void UninstallRemovesWhatIsListedAndTheFolderOnlyWhenEmpty()
     {
         string key = "Suite" + Guid.NewGuid().ToString("N");
         string target = Directory.CreateDirectory(Path.Combine(folder, "target")).FullName;
+        string app = Path.Combine(target, "App");
         foreach (string name in new[] { "setup.exe", "WshStub.dll", "uninstall.exe" })
             File.Copy(Path.Combine(Bin, name), Path.Combine(folder, name));
         File.WriteAllLines(Path.Combine(folder, "setup.ini"), new[] {
@@ -29,18 +30,25 @@ public class UninstallTests
             "[shortcut]", "path=app.exe", "name=" + key, "desktop=TRUE", "[Association]", "ext=." + key, "app=app.exe",
             "[exist]", "file=app.exe", "[uninstall]", "name=" + key, "RegKey=" + key });
         Directory.CreateDirectory(Path.Combine(folder, "data"));
-        File.WriteAllText(Path.Combine(folder, "data", "pack.exe"), "#!/bin/sh\nmkdir -p App/lib && echo > App/app.exe && echo > App/lib/x.dll\n");
+        File.WriteAllText(Path.Combine(folder, "data", "pack.exe"), "#!/bin/sh\nmkdir -p App/lib && echo > App/app.exe && echo > App/lib/x.dll\n" +
+            "printf '[install]\\nfolder=lib\\nfiles=app.exe, setting.ini\\nfiles1=install.txt\\n' > App/install.txt\n");
         Process.Start("chmod", "+x \"" + Path.Combine(folder, "data", "pack.exe") + "\"").WaitForExit();
         Assert.Equal(0, Run(Path.Combine(folder, "setup.exe"), ""));
-        string txt = Path.Combine(target, "App", "install.txt");
-        string desktop = Array.Find(File.ReadAllLines(txt), l => l.StartsWith("desktop=")).Substring(8).Replace('\\', '/');
+        string txt = Path.Combine(app, "install.txt");
+        string[] lines = File.ReadAllLines(txt);
+        string desktop = Array.Find(lines, l => l.StartsWith("desktop=")).Substring(8).Replace('\\', '/');
         Assert.True(File.Exists(desktop));
+        File.WriteAllText(Path.Combine(app, "mine.txt"), "");
 
         Assert.Equal(0, Run(Path.Combine(folder, "uninstall.exe"), "/silent \"" + txt + "\""));
-        Assert.False(Directory.Exists(Path.Combine(target, "App")));
+        Assert.Equal(new[] { Path.Combine(app, "mine.txt") }, Directory.GetFileSystemEntries(app));
         Assert.False(File.Exists(desktop));
         Assert.Null(Registry.ClassesRoot.OpenSubKey("." + key));
         Assert.Null(Registry.LocalMachine.OpenSubKey(@"SOFTWARE\Wow6432Node\Microsoft\Windows\CurrentVersion\Uninstall\" + key));
+
+        File.WriteAllLines(txt, new[] { "[install]", Array.Find(lines, l => l.StartsWith("path=")), "files=mine.txt, install.txt" });
+        Assert.Equal(0, Run(Path.Combine(folder, "uninstall.exe"), "/silent \"" + txt + "\""));
+        Assert.False(Directory.Exists(app));
     }
 
     [Fact]

@@ -42,27 +42,27 @@ internal static class Program
         string strReg = Ini(strTxt, "registry", "key");
         if (strReg != "") Registry.LocalMachine.DeleteSubKeyTree(@"SOFTWARE\Wow6432Node\Microsoft\Windows\CurrentVersion\Uninstall\" + strReg, false);
 
+        // The listed folders (folder, folder1-9) and files (files, files1-9) go, then the install
+        // folder only when no file is left below it, as 008's deleteFilesByList does.
         for (int i = 0; i <= 9; i++)
         {
-            string strNo = i == 0 ? "" : i.ToString();
-            foreach (string strFile in Ini(strTxt, "install", "files" + strNo).Split(','))
-                DeleteFile(Rooted(strPath, strFile.Trim()));
-            string strDir = Rooted(strPath, Ini(strTxt, "install", "folder" + strNo));
-            if (strDir != "" && Directory.Exists(strDir)) Directory.Delete(strDir, true);
+            string strDir = Ini(strTxt, "install", "folder" + (i == 0 ? "" : i.ToString()));
+            if (strDir == "") continue;
+            strDir = strPath + strDir;
+            if (basDefine.blnCheckFolder(ref strDir)) Directory.Delete(strDir, true);
         }
-        if (Directory.Exists(strPath)) Directory.Delete(strPath, true);
+        for (int i = 0; i <= 9; i++)
+            foreach (string strFile in Ini(strTxt, "install", "files" + (i == 0 ? "" : i.ToString())).Split(','))
+                if (strFile.Trim() != "") DeleteFile(strPath + strFile.Trim());
+        // strPath is the folder install.txt lay in; run by /Remove from there, uninstall.exe may have
+        // removed the FileSystemObject stand-in beside it by now, so no folder test follows.
+        if (Directory.GetFiles(strPath, "*.*", SearchOption.AllDirectories).Length == 0) Directory.Delete(strPath, true);
         return Finish(blnSilent, 0);
     }
 
     private static string Ini(string strFile, string strSection, string strKey)
     {
         return basDefine.strGetIniParameter(ref strFile, ref strSection, ref strKey);
-    }
-
-    private static string Rooted(string strPath, string strName)
-    {
-        if (strName == "" || Path.IsPathRooted(strName)) return strName;
-        return strPath + strName;
     }
 
     private static void DeleteFile(string strFile)

@@ -382,14 +382,14 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Does nothing unless uninstall.txt exists and its recorded path matches this folder. Shortcut
+    ''' Does nothing unless install.txt exists and its recorded path matches this folder. Shortcut
     ''' entries are absolute paths and are deleted only if present.
     ''' </summary>
     Private Sub deletePreInstall()
         Dim tmpPath As String = txtPath.Text
         If Mid(tmpPath, tmpPath.Length) <> "\" Then tmpPath = tmpPath & "\"
         Dim tmpPath2 As String = tmpPath & strFolder
-        tmpPath = tmpPath2 & "uninstall.txt"
+        tmpPath = tmpPath2 & "install.txt"
 
         If System.IO.File.Exists(tmpPath) = False Then Exit Sub
 

@@ -20,9 +20,9 @@ Public Class AddOnSetupTests
         MakePackage(Path.Combine(data, "SCP_A.~xe"), "mkdir -p SCP && echo > SCP/SCP.apx && echo > basic.txt")
         MakePackage(Path.Combine(data, "SCP_G.~xe"), "true")
         ' The launcher step changes to the local application data folder; C:\ is reached as a
-        ' folder relative to the CAD folder.
+        ' folder relative to the CAD folder, or to Add-Ons when renvirix skips the G package.
         Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData))
-        Directory.CreateDirectory(Path.Combine(cad, "Add-Ons"))
+        Directory.CreateDirectory(Path.Combine(cad, "Add-Ons", "C:"))
         Directory.CreateDirectory(Path.Combine(cad, "C:"))
     End Sub
 
@@ -43,6 +43,55 @@ Public Class AddOnSetupTests
         Assert.False(Directory.Exists(Path.Combine(cad, "Add-Ons", "SCP")))
         Assert.False(Directory.Exists(Path.Combine(cad, "SCP_Library_" & version)))
         Assert.Null(UninstallEntry("SCPforAC" & version))
+    End Sub
+
+    <Fact>
+    Public Sub RenvirixInstallSkipsG()
+        Dim data As String = Path.Combine(folder, "data")
+        SCPforAC2X.basStandard.blnWriteIniParameter(Path.Combine(data, "SCP.ini"), "system", "renvirix", "true")
+        MakePackage(Path.Combine(data, "SCP_G.~xe"), "echo > g.txt")
+        Try
+            Assert.Equal(0, Run(Path.Combine(folder, "SCPforAC2Xsetup.exe"), """" & cad & """ True"))
+            Assert.True(File.Exists(Path.Combine(cad, "Add-Ons", "SCP", "SCP.apx")))
+            Assert.True(File.Exists(Path.Combine(cad, "Add-Ons", "basic.txt")))
+            Assert.Contains("Renvirix=True", File.ReadAllLines(Path.Combine(cad, "Add-Ons", "SCP", "SCP.ini")))
+            Using entry As RegistryKey = UninstallEntry("SCPforAC" & version)
+                Assert.NotNull(entry)
+            End Using
+            Assert.False(File.Exists(Path.Combine(cad, "g.txt")))
+        Finally
+            Registry.LocalMachine.DeleteSubKeyTree(UninstallKey & "SCPforAC" & version, False)
+        End Try
+    End Sub
+
+    ' The Windows Installer stand-in goes where the setup computes it under Mono and is removed
+    ' again; the setup runs with its own local application data folder, where the stand-in puts
+    ' the NPT admin tool.
+    <Fact>
+    Public Sub NptInstallRunsTheWindowsInstaller()
+        Dim ini As String = Path.Combine(folder, "data", "SCP.ini")
+        SCPforAC2X.basStandard.blnWriteIniParameter(ini, "system", "NPT", "true")
+        SCPforAC2X.basStandard.blnWriteIniParameter(ini, "system", "NTP", "2021/01/01")
+        File.WriteAllText(Path.Combine(folder, "data", "NptClient.~si"), "msi")
+        Dim local As String = NewFolder()
+        Dim saved As String = Environment.GetEnvironmentVariable("XDG_DATA_HOME")
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", local)
+        Directory.CreateDirectory("/SysWOW64")
+        File.Copy(Path.Combine(BinPath, "..", "stubs", "msiexec"), "/SysWOW64/msiexec.exe", True)
+        Try
+            Dim exe As String = Path.Combine(folder, "SCPforAC2Xsetup.exe")
+            Dim install As String = "/i " & folder & "\data\NptClient.msi /qn"
+            Assert.Equal(0, Run(exe, """" & cad & """ True"))
+            Assert.Equal({install}, File.ReadAllLines("/SysWOW64/msiexec.log"))
+            ' An admin tool older than the INI's NTP date is removed before the client is installed.
+            File.SetLastWriteTime(Path.Combine(local, "C:", "Program Files (x86)", "SCPLicense", "NPTUserLicenseAdminister_GB.exe"), New Date(2020, 1, 1))
+            Assert.Equal(0, Run(exe, """" & cad & """ True"))
+            Assert.Equal({install, "/x {E7ED5D1F-D311-425F-B745-DE657FF3FD21} /qn", install}, File.ReadAllLines("/SysWOW64/msiexec.log"))
+        Finally
+            Directory.Delete("/SysWOW64", True)
+            Environment.SetEnvironmentVariable("XDG_DATA_HOME", saved)
+            Registry.LocalMachine.DeleteSubKeyTree(UninstallKey & "SCPforAC" & version, False)
+        End Try
     End Sub
 
     <Fact>

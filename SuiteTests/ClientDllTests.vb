@@ -1,8 +1,90 @@
+Imports System.Net
+Imports System.Net.Sockets
 Imports ClientDll_GB
+Imports ServerIfCommon
 Imports Xunit
 
-' 001: ClientDllAccess and ClientDllIf as SCPlicense calls them, with the refusing stand-in.
+' 001: ClientDllAccess and ClientDllIf as SCPlicense calls them, with the refusing stand-in or a
+' server of the test's own.
 Public Class ClientDllTests
+
+    ' A licence server of the test's own on 127.0.0.1 that the session is pointed at: it keeps the
+    ' request XML of each call and answers it with Answer(call name).
+    Private Class Listener
+        Implements IDisposable
+        Public ReadOnly Requests As New List(Of String)
+        Public Answer As Func(Of String, String)
+        Private ReadOnly http As New HttpListener()
+
+        Public Sub New(answer As Func(Of String, String))
+            Me.Answer = answer
+            Dim tcp As New TcpListener(IPAddress.Loopback, 0)
+            tcp.Start()
+            Dim url As String = "http://127.0.0.1:" & CType(tcp.LocalEndpoint, IPEndPoint).Port & "/"
+            tcp.Stop()
+            http.Prefixes.Add(url)
+            http.Start()
+            Task.Run(AddressOf Serve)
+            j.ri = New CommonLibrary.ClientServerConnect With {.ServerUrl1 = url}
+        End Sub
+
+        Private Sub Serve()
+            Dim soap As XNamespace = "http://schemas.xmlsoap.org/soap/envelope/", ns As XNamespace = "http://tempuri.org/"
+            Do
+                Dim context As HttpListenerContext
+                Try
+                    context = http.GetContext()
+                Catch ex As Exception
+                    Return
+                End Try
+                Dim body As String = ""
+                If context.Request.HttpMethod = "POST" Then
+                    Dim operation As XElement = XDocument.Load(context.Request.InputStream).Root.Elements().Last().Elements().First()
+                    Dim name As String = operation.Name.LocalName
+                    SyncLock Requests
+                        Requests.Add(operation.Value)
+                    End SyncLock
+                    body = New XDocument(New XElement(soap + "Envelope", New XElement(soap + "Body",
+                               New XElement(ns + (name & "Response"), New XElement(ns + (name & "Result"), Answer(name)))))).ToString()
+                    context.Response.ContentType = "text/xml; charset=utf-8"
+                End If
+                Dim data As Byte() = Text.Encoding.UTF8.GetBytes(body)
+                context.Response.OutputStream.Write(data, 0, data.Length)
+                context.Response.Close()
+            Loop
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            http.Close()
+            j.ri = Nothing
+        End Sub
+    End Class
+
+    ' The stand-in's refusal of a licence request.
+    Private Shared Function Refusal(name As String) As String
+        Return New BDLicenseResponse().XmlSerialize()
+    End Function
+
+    Private Shared Function Grant(ParamArray ids As Byte()) As String
+        Dim info As New BDLicenseInfo With {.LicenseForm = 1, .ExpirationDate = Date.Today.AddDays(30)}
+        info.Options.AddRange(ids.Select(Function(id) New [Option] With {.OptionID = id}))
+        Dim response As New BDLicenseResponse With {.ReturnCode = 1}
+        response.LoginResponse = New BDLoginResponse With {.Status = True, .ServerMsg = "granted", .UserName = "Tanaka"}
+        response.LicenseInfos.Add(info)
+        Return response.XmlSerialize()
+    End Function
+
+    Private Shared Function NewAccess() As ClientDllAccess
+        Dim access As New ClientDllAccess()
+        access.SetUserID("user")
+        access.SetUserPW("alpha1")
+        access.SetApplicationID(65002)
+        access.SetApplicationVer(100)
+        access.ClsOptionID()
+        access.SetOptionID(20)
+        access.SetOptionID(21)
+        Return access
+    End Function
 
     Private Shared Function CallMode(mode As Integer, ByRef int0 As Integer, ByRef int1 As Integer) As Boolean
         Dim s As String = "", b As Boolean, d As Date, i As Integer, f As Double
@@ -13,17 +95,47 @@ Public Class ClientDllTests
 
     <Fact>
     Public Sub LicenseRequestReturnsTheRefusal()
-        Dim access As New ClientDllAccess()
-        access.SetUserID("user")
-        access.SetUserPW("pw")
-        access.SetApplicationID(65001)
-        access.SetApplicationVer(100)
-        access.SetOptionID(20)
-        access.SetOptionID(21)
+        Dim access As ClientDllAccess = NewAccess()
         Assert.Equal(-1, access.LicenseRequest())
         Assert.Equal(-1, access.LicenseReturn())
         Assert.Equal(-1, access.GetOneOptionLicense(20))
         Assert.Equal(-1, access.GetRegOptionCount())
+    End Sub
+
+    <Fact>
+    Public Sub LicenseRequestSendsPasswordApplicationAndOptions()
+        Using server As New Listener(AddressOf Refusal)
+            Assert.Equal(-1, NewAccess().LicenseRequest())
+            Dim request As BDLicenseRequest = BDLicenseRequest.XmlDeserialize(server.Requests.Single())
+            Assert.Equal("alpha1", request.LoginRequest.Password)
+            Assert.Equal(65002, CInt(request.LicenseInfos(0).ApplicationID))
+            Assert.Equal({0, 20, 21}, request.LicenseInfos(0).Options.Select(Function(o) CInt(o.OptionID)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GrantFillsTheStateAndARefusalResetsIt()
+        Using server As New Listener(Function(name) If(name = "BDLicenseInfo", Grant(22), Grant(20, 21)))
+            Try
+                Dim access As ClientDllAccess = NewAccess()
+                Assert.Equal(1, access.LicenseRequest())
+                Assert.True(access.GotInformation)
+                Assert.Equal(2, access.GetOwnedOptionCount())
+                Assert.Equal(21, access.GetOwnedOptionID(2))
+                Assert.Equal(1, access.GetRegOptionCount())
+                Assert.Equal(22, access.GetRegOptionID(1))
+                Assert.Equal("Tanaka", access.UserName)
+                Assert.Equal("1", access.LicenseForm)
+                Assert.Equal(30L, access.RetentionPeriod)
+                server.Answer = AddressOf Refusal
+                Assert.Equal(-1, access.LicenseRequest())
+                Assert.False(access.GotInformation)
+            Finally
+                B.lv = New List(Of [Option])
+                ClientDllIf.dspAppOptionList = B.lv
+                ClientDllIf.dspExtendedAppOptionList = New List(Of [Option])
+            End Try
+        End Using
     End Sub
 
     <Fact>

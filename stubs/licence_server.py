@@ -12,10 +12,11 @@ LOGIN = "<Status>false</Status><ServerMsg>%s</ServerMsg><SQLServerConErr>false</
 ANSWERS = {
     # login: BDLoginResponse with status false
     "ADLogin": "<BDLoginResponse>%s</BDLoginResponse>" % LOGIN,
-    # licence calls: ReturnOneOptionLicenseResponse with a negative code
-    "ADLicenseRequest": "<ReturnOneOptionLicenseResponse><Ret>-1</Ret><Status>false</Status><ServerMsg>%s</ServerMsg></ReturnOneOptionLicenseResponse>" % MSG,
+    # licence calls: request and reget as BDLicenseResponse whose login response refuses, return as
+    # ReturnOneOptionLicenseResponse with a negative code
+    "ADLicenseRequest": "<BDLicenseResponse><LoginResponse>%s</LoginResponse></BDLicenseResponse>" % LOGIN,
     "ADLicenseReturn": "<ReturnOneOptionLicenseResponse><Ret>-1</Ret><Status>false</Status><ServerMsg>%s</ServerMsg></ReturnOneOptionLicenseResponse>" % MSG,
-    "ADLicenseReget": "<ReturnOneOptionLicenseResponse><Ret>-1</Ret><Status>false</Status><ServerMsg>%s</ServerMsg></ReturnOneOptionLicenseResponse>" % MSG,
+    "ADLicenseReget": "<BDLicenseResponse><LoginResponse>%s</LoginResponse></BDLicenseResponse>" % LOGIN,
     # BD calls: BDLicenseResponse whose login response refuses
     "BDLicenseInfo": "<BDLicenseResponse><LoginResponse>%s</LoginResponse></BDLicenseResponse>" % LOGIN,
     "BDLicenseRequest": "<BDLicenseResponse><LoginResponse>%s</LoginResponse></BDLicenseResponse>" % LOGIN,

@@ -10,14 +10,10 @@ Partial Public Class ClientDllIf
     Friend Shared dspMaintenanceDay As Date
     Friend Shared dspExpirationDay As Date
     Friend Shared dspMessage As String = ""
-    Friend Shared dspLicenseInfo As New LicenseInfo()
+    Friend Shared dspLicenseInfo As New BDLicenseInfo()
     Friend Shared dspLicenseForm As Byte
     Friend Shared dspAppOptionList As New List(Of [Option])
     Friend Shared dspExtendedAppOptionList As New List(Of [Option])
-
-    Friend Class LicenseInfo
-        Friend UsingUserName As String = ""
-    End Class
 
 End Class
 

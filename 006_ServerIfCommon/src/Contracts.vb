@@ -33,6 +33,8 @@ End Module
 <Serializable()>
 Public Class BDLoginRequest
     Public UserID As String = ""
+    Public Password As String = ""
+    Public NewPassword As String = ""
 
     Public Function XmlSerialize() As String
         Return XmlText.Serialize(Me)
@@ -48,6 +50,8 @@ Public Class BDLoginResponse
     Public Status As Boolean = False
     Public ServerMsg As String = ""
     Public SQLServerConErr As Boolean = False
+    Public UserName As String = ""
+    Public MaintenanceDate As Date
 
     Public Function XmlSerialize() As String
         Return XmlText.Serialize(Me)
@@ -64,9 +68,14 @@ Public Class BDLicenseInfo
     Public ApplicationVersion As Short = 0
     Public ApplicationName As String = ""
     Public ApplicationRevision As Short = 0
+    Public InstallationDir As String = ""
+    Public OptionExist As Boolean = False
     Public LicenseID As Integer = 0
     Public UsingLicenseID As Integer = 0
+    Public UsingUserName As String = ""
+    Public ExpirationDate As Date
     Public LicenseForm As Byte = 0
+    Public Options As New List(Of [Option])
 
     Public Function XmlSerialize() As String
         Return XmlText.Serialize(Me)
@@ -80,6 +89,7 @@ End Class
 <Serializable()>
 Public Class BDLicenseRequest
     Public LoginRequest As New BDLoginRequest()
+    Public LicenseInfos As New List(Of BDLicenseInfo)
 
     Public Function XmlSerialize() As String
         Return XmlText.Serialize(Me)
@@ -92,7 +102,11 @@ End Class
 
 <Serializable()>
 Public Class BDLicenseResponse
+    ''' <summary>1 when the licence is granted, else the refusal's code (element Ret, as in ReturnOneOptionLicenseResponse).</summary>
+    <XmlElement("Ret")>
+    Public ReturnCode As Integer = 0
     Public LoginResponse As New BDLoginResponse()
+    Public LicenseInfos As New List(Of BDLicenseInfo)
 
     Public Function XmlSerialize() As String
         Return XmlText.Serialize(Me)

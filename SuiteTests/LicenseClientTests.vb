@@ -1,8 +1,11 @@
+Imports System.Net
+Imports System.Net.Sockets
 Imports System.Text
 Imports LicenseClient
+Imports ServerIfCommon
 Imports Xunit
 
-' 010: the licence data, the registry record, and LicenseForm's get-new-info press.
+' 010: the licence data, the registry record, and LicenseForm's licence list, get and return.
 Public Class LicenseClientTests
 
     <Fact>
@@ -55,15 +58,163 @@ Public Class LicenseClientTests
         Assert.Equal({"7", "secret text", "True"}, {loaded.Flag.ToString(), loaded.Text, loaded.Enabled.ToString()})
     End Sub
 
+    ' New info, get and return against the refusing stand-in each end in its message.
     <Fact>
-    Public Sub GetNewInfoShowsTheRefusal()
+    Public Sub NewInfoGetAndReturnEndInTheRefusal()
         Dim form As New LicenseForm()
         form.Show()
-        Dim shown As Task(Of Boolean) = PressEnterOn("LicenseForm", 1)
+        Dim shown As Task(Of Boolean) = PressEnterOn(form.Text, 1)
         form.GetNewInfoButton.PerformClick()
         Assert.True(shown.Result)
-        Assert.Contains("refused", form.ReturnStatusLabel.Text)
         Assert.Equal(0, form.GetAppGrid.Rows.Count)
+        ' Rows of the test's own, so that a checked row enables get and return.
+        Dim session As LicenseSession = CType(GetField(form, "_session"), LicenseSession)
+        Dim grids As DataGridView() = {form.GetAppGrid, form.ReturnAppGrid}
+        Dim tabs As TabPage() = {form.GetTab, form.ReturnTab}
+        Dim buttons As Button() = {form.LicenseGetButton, form.LicenseReturnButton}
+        For n As Integer = 0 To 1
+            ' get: licence 11, free; return: licence 12, in use
+            session.ShowLicenseList(TwoLicences().LicenseInfos, grids(n))
+            grids(n).Rows(n).Cells(0).Value = True
+            form.MainTabs.SelectedTab = tabs(n)
+            shown = PressEnterOn(form.Text, 1)
+            buttons(n).PerformClick()
+            Assert.True(shown.Result)
+        Next
+        Dim text As String = CStr(CallPrivate(form, "RequestLicense", New BDLicenseRequest(), New List(Of LicenseData)))
+        Assert.Contains("refused", text)
         form.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub LicenceListFillsTheGridAndTheCheckEnablesGet()
+        Using server As New Listener()
+            Dim form As LicenseForm = ListedForm(server)
+            Assert.Equal(2, form.GetAppGrid.Rows.Count)
+            Assert.Equal({"SCP", "SCP-R"}, form._appInfos.Select(Function(data) data.Title))
+            Assert.Equal({1, 2}, form._appInfos(0).Options.Select(Function(item) CInt(item.OptionID)))
+            Assert.Equal({1}, {form.GetAppGrid.Rows(1).Cells(StringTable.EmbeddedString009()).Value})
+            form.GetAppGrid.Rows(0).Cells(0).Value = True
+            Assert.True(form.LicenseGetButton.Enabled)
+            form.GetAppGrid.Rows(0).Cells(0).Value = False
+            Assert.False(form.LicenseGetButton.Enabled)
+            form.Dispose()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GetSendsTheCheckedLicence()
+        Using server As New Listener()
+            Dim form As LicenseForm = ListedForm(server)
+            form.GetAppGrid.Rows(0).Cells(0).Value = True
+            Dim shown As Task(Of Boolean) = PressEnterOn(form.Text, 1)
+            form.LicenseGetButton.PerformClick()
+            Assert.True(shown.Result)
+            Dim request As BDLicenseRequest = BDLicenseRequest.XmlDeserialize(server.Requests("BDLicenseRequest"))
+            Assert.Equal({11}, request.LicenseInfos.Select(Function(info) info.LicenseID))
+            Assert.Equal(Environment.UserName, request.LoginRequest.UserID)
+            form.Dispose()
+        End Using
+    End Sub
+
+    ' Return sends the checked licence in use with the user and its options; the answer's message
+    ' names the application that the server refuses, with the reason.
+    <Fact>
+    Public Sub ReturnSendsTheLicenceAndTheAnswerNamesTheRefusal()
+        Using server As New Listener()
+            Dim form As LicenseForm = ListedForm(server, False)
+            form.ReturnAppGrid.Rows(1).Cells(0).Value = True
+            Dim shown As Task(Of Boolean) = PressEnterOn(form.Text, 1)
+            form.LicenseReturnButton.PerformClick()
+            Assert.True(shown.Result)
+            Dim request As BDLicenseRequest = BDLicenseRequest.XmlDeserialize(server.Requests("BDLicenseRequest"))
+            Dim licence As BDLicenseInfo = request.LicenseInfos.Single()
+            Assert.Equal({"12", "7", Environment.UserName, "3"}, {licence.LicenseID.ToString(), licence.UsingLicenseID.ToString(), licence.UserID, licence.Options.Single().OptionID.ToString()})
+            Dim apps As New List(Of LicenseData) From {New LicenseData("", "") With {.ApplicationId = 65002, .ApplicationVersion = 20}}
+            Dim text As String = CStr(CallPrivate(form, "RequestLicense", request, apps))
+            Assert.Contains("SCP-R: no seat", text)
+            form.Dispose()
+        End Using
+    End Sub
+
+    ' The form, its licence list from the listener on the tab of get (or of return).
+    Private Shared Function ListedForm(server As Listener, Optional getTab As Boolean = True) As LicenseForm
+        Dim form As New LicenseForm()
+        form.Show()
+        ClientDll_GB.j.ri.ServerUrl1 = server.Url
+        ClientDll_GB.j.ri.ServerUrl2 = server.Url
+        If getTab Then
+            form.GetNewInfoButton.PerformClick()
+        Else
+            form.MainTabs.SelectedTab = form.ReturnTab
+            form.ReturnNewInfoButton.PerformClick()
+        End If
+        Return form
+    End Function
+
+    ' Licence 11 of SCP (options 1, 2, 2) and licence 12 of SCP-R, in use (option 3).
+    Private Shared Function TwoLicences() As BDLicenseResponse
+        Dim response As New BDLicenseResponse()
+        response.LoginResponse.Status = True
+        Dim scp As New BDLicenseInfo With {.LicenseID = 11, .ApplicationID = 65001, .ApplicationName = "SCP", .ApplicationVersion = 20}
+        scp.Options.AddRange({New [Option] With {.OptionID = 1}, New [Option] With {.OptionID = 2}, New [Option] With {.OptionID = 2}})
+        Dim scpR As New BDLicenseInfo With {.LicenseID = 12, .ApplicationID = 65002, .ApplicationName = "SCP-R", .ApplicationVersion = 20, .UsingLicenseID = 7}
+        scpR.Options.Add(New [Option] With {.OptionID = 3})
+        response.LicenseInfos.AddRange({scp, scpR})
+        Return response
+    End Function
+
+    ' A licence server of the test's own on 127.0.0.1: it keeps the XML of each call's request and
+    ' answers BDLicenseInfo with TwoLicences and BDLicenseRequest with SCP granted, SCP-R refused.
+    Private Class Listener
+        Implements IDisposable
+        Public ReadOnly Url As String
+        Public ReadOnly Requests As New Concurrent.ConcurrentDictionary(Of String, String)
+        Private ReadOnly http As New HttpListener()
+
+        Public Sub New()
+            Dim probe As New TcpListener(IPAddress.Loopback, 0)
+            probe.Start()
+            Dim port As Integer = CType(probe.LocalEndpoint, IPEndPoint).Port
+            probe.Stop()
+            Url = "http://127.0.0.1:" & port & "/ServerIF.asmx"
+            http.Prefixes.Add("http://127.0.0.1:" & port & "/")
+            http.Start()
+            Task.Run(AddressOf Serve)
+        End Sub
+
+        Private Sub Serve()
+            Dim codes As New BDLicenseResponse()
+            codes.LoginResponse.Status = True
+            codes.LicenseCodes.Add(New LicenseCode With {.ApplicationID = 65001, .ApplicationVersion = 20, .Status = True})
+            codes.LicenseCodes.Add(New LicenseCode With {.ApplicationID = 65002, .ApplicationVersion = 20, .ServerMsg = "no seat"})
+            Dim answers As New Dictionary(Of String, String) From {{"BDLicenseInfo", TwoLicences().XmlSerialize()}, {"BDLicenseRequest", codes.XmlSerialize()}}
+            Dim soap As XNamespace = "http://schemas.xmlsoap.org/soap/envelope/"
+            Dim tempuri As XNamespace = "http://tempuri.org/"
+            While http.IsListening
+                Dim context As HttpListenerContext
+                Try
+                    context = http.GetContext()
+                Catch ex As Exception
+                    Return
+                End Try
+                Dim reply As String = "listener"
+                If context.Request.HttpMethod = "POST" Then
+                    Dim pXml As XElement = XDocument.Load(context.Request.InputStream).Descendants(tempuri + "pXml").Single()
+                    Dim name As String = pXml.Parent.Name.LocalName
+                    Requests(name) = pXml.Value
+                    reply = New XElement(soap + "Envelope", New XElement(soap + "Body", New XElement(tempuri + (name & "Response"), New XElement(tempuri + (name & "Result"), answers(name))))).ToString()
+                    context.Response.ContentType = "text/xml; charset=utf-8"
+                End If
+                Dim bytes As Byte() = Encoding.UTF8.GetBytes(reply)
+                context.Response.ContentLength64 = bytes.Length
+                context.Response.OutputStream.Write(bytes, 0, bytes.Length)
+                context.Response.Close()
+            End While
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            http.Stop()
+        End Sub
+    End Class
 End Class

@@ -60,6 +60,7 @@ End Class
 
 <Serializable()>
 Public Class BDLicenseInfo
+    Public UserID As String = ""
     Public ApplicationID As UInt16 = 0
     Public ApplicationVersion As Short = 0
     Public ApplicationName As String = ""
@@ -67,6 +68,7 @@ Public Class BDLicenseInfo
     Public LicenseID As Integer = 0
     Public UsingLicenseID As Integer = 0
     Public LicenseForm As Byte = 0
+    Public Options As New List(Of [Option])
 
     Public Function XmlSerialize() As String
         Return XmlText.Serialize(Me)
@@ -80,6 +82,7 @@ End Class
 <Serializable()>
 Public Class BDLicenseRequest
     Public LoginRequest As New BDLoginRequest()
+    Public LicenseInfos As New List(Of BDLicenseInfo)
 
     Public Function XmlSerialize() As String
         Return XmlText.Serialize(Me)
@@ -93,6 +96,8 @@ End Class
 <Serializable()>
 Public Class BDLicenseResponse
     Public LoginResponse As New BDLoginResponse()
+    Public LicenseInfos As New List(Of BDLicenseInfo)
+    Public LicenseCodes As New List(Of LicenseCode)
 
     Public Function XmlSerialize() As String
         Return XmlText.Serialize(Me)

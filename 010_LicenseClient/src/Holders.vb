@@ -105,6 +105,10 @@ Friend Module StringTable
     Friend Function EmbeddedString403() As String
         Return Space(20)
     End Function
+    ' Licence get's message for a licence in use: the removed code's string, whose number is lost.
+    Friend Function LicenseInUseText() As String
+        Return "LicenseInUseText"
+    End Function
 End Module
 
 ''' <summary>

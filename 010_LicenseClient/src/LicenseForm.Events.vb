@@ -18,68 +18,136 @@ Partial Public Class LicenseForm
         _isLoaded = True
     End Sub
 
-    ' New information: the server's licence list (BDLicenseInfo).
-    Private Sub GetNewInfoButton_Click(sender As Object, e As EventArgs) Handles GetNewInfoButton.Click, ReturnNewInfoButton.Click
-        AskServer(True)
+    ' New information: the licences of the user, one row each in the grid of the button's tab.
+    Private Sub NewInfoButton_Click(sender As Object, e As EventArgs) Handles GetNewInfoButton.Click, ReturnNewInfoButton.Click
+        _session.GetLicenseInfo(Me, If(sender Is GetNewInfoButton, GetAppGrid, ReturnAppGrid))
     End Sub
 
-    ' Licence get and return: a BDLicenseRequest for the checked rows.
-    Private Sub LicenseButton_Click(sender As Object, e As EventArgs) Handles LicenseGetButton.Click, LicenseReturnButton.Click
-        AskServer(False)
-    End Sub
-
-    Private Sub CheckButton_Click(sender As Object, e As EventArgs) Handles GetAllCheckButton.Click, GetUnCheckButton.Click, ReturnAllCheckButton.Click, ReturnUnCheckButton.Click
-        Dim grid As DataGridView = If(sender Is GetAllCheckButton OrElse sender Is GetUnCheckButton, GetAppGrid, ReturnAppGrid)
-        _isChecked = (sender Is GetAllCheckButton OrElse sender Is ReturnAllCheckButton)
-        For Each row As DataGridViewRow In Helpers.GetGridRows1(grid)
-            Helpers.GetCellAt1(Helpers.GetRowCells1(row), 0).Value = _isChecked
+    ' The options of a licence into its LicenseData, each option ID once.
+    Friend Sub AddOptions(ByVal data As LicenseData, ByVal options As List(Of [Option]))
+        For Each item As [Option] In options
+            Dim known As Boolean = False
+            For Each have As [Option] In data.Options
+                If Helpers.GetOptionId1(have) = Helpers.GetOptionId2(item) Then known = True
+            Next
+            If Not known Then data.Options.Add(item)
         Next
     End Sub
 
-    ' Shows the last return code again.
-    Private Sub ReturnCodeRedispButton_Click(sender As Object, e As EventArgs) Handles ReturnCodeRedispButton.Click
-        ReturnStatusLabel.Text = _selectedCode
+    ' Licence get: the checked licences that no one uses, in one request.
+    Private Sub LicenseGetButton_Click(sender As Object, e As EventArgs) Handles LicenseGetButton.Click
+        Dim request As New BDLicenseRequest With {.LoginRequest = _loginRequest}
+        Dim apps As New List(Of LicenseData)
+        For Each row As DataGridViewRow In Helpers.GetGridRows1(GetAppGrid)
+            If Helpers.CompareObjectsEqual1(Helpers.GetCellValue1(Helpers.GetCellAt1(Helpers.GetRowCells1(row), 0)), True, False) Then
+                Helpers.WriteLine1(Helpers.GetObjectValue1(Helpers.GetCellValue2(Helpers.GetCellByName1(Helpers.GetRowCells2(row), StringTable.EmbeddedString028()))))
+                If Helpers.CompareObjectsNotEqual1(Helpers.GetCellValue3(Helpers.GetCellByName2(Helpers.GetRowCells3(row), StringTable.EmbeddedString049())), 0, False) Then
+                    Helpers.ShowMessage1(StringTable.LicenseInUseText(), Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    Continue For
+                End If
+                Dim info As BDLicenseInfo = _licenseInfos(Helpers.ToInt1(Helpers.GetCellValue4(Helpers.GetCellByName3(Helpers.GetRowCells4(row), StringTable.EmbeddedString009()))))
+                For Each app As LicenseData In _appInfos
+                    If app.ApplicationId = Helpers.GetApplicationId1(info) AndAlso app.ApplicationVersion = Helpers.GetApplicationVersion1(info) Then
+                        request.LicenseInfos.Add(info)
+                        apps.Add(app)
+                        Exit For
+                    End If
+                Next
+            End If
+        Next
+        ShowAnswer(request, apps)
     End Sub
 
-    Private Sub AskServer(ByVal licenseInfo As Boolean)
-        If _isBusy Then Exit Sub
-        _isBusy = True
+    ' The check box's edit counts at once, not only when the cell is left.
+    Private Sub AppGrid_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles GetAppGrid.CurrentCellDirtyStateChanged, ReturnAppGrid.CurrentCellDirtyStateChanged
+        CType(sender, DataGridView).CommitEdit(DataGridViewDataErrorContexts.Commit)
+    End Sub
+
+    ' Get and return are enabled while a row of their grid is checked and the server answers.
+    Private Sub AppGrid_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles GetAppGrid.CellValueChanged, ReturnAppGrid.CellValueChanged
+        Helpers.SetControlEnabled1(If(sender Is GetAppGrid, LicenseGetButton, LicenseReturnButton), IsRowChecked(CType(sender, DataGridView)) AndAlso Helpers.Reconnect1(j.ri))
+    End Sub
+
+    Private Function IsRowChecked(ByVal grid As DataGridView) As Boolean
+        For Each row As DataGridViewRow In Helpers.GetGridRows2(grid)
+            If Helpers.CompareObjectsEqual2(Helpers.GetCellValue5(Helpers.GetCellAt2(Helpers.GetRowCells5(row), 0)), True, False) Then Return True
+        Next
+        Return False
+    End Function
+
+    ' Licence return: the checked licences in use, each with the options of its LicenseData.
+    Private Sub LicenseReturnButton_Click(sender As Object, e As EventArgs) Handles LicenseReturnButton.Click
+        Dim request As New BDLicenseRequest With {.LoginRequest = _loginRequest}
+        Dim apps As New List(Of LicenseData)
+        For Each row As DataGridViewRow In Helpers.GetGridRows3(ReturnAppGrid)
+            If Helpers.CompareObjectsEqual3(Helpers.GetCellValue6(Helpers.GetCellAt3(Helpers.GetRowCells6(row), 0)), True, False) Then
+                Helpers.WriteLine2(Helpers.GetObjectValue2(Helpers.GetCellValue7(Helpers.GetCellByName4(Helpers.GetRowCells7(row), StringTable.EmbeddedString028()))))
+                Dim info As BDLicenseInfo = _licenseInfos(Helpers.ToInt2(Helpers.GetCellValue8(Helpers.GetCellByName5(Helpers.GetRowCells8(row), StringTable.EmbeddedString009()))))
+                If Helpers.CompareObjectsNotEqual2(Helpers.GetCellValue9(Helpers.GetCellByName6(Helpers.GetRowCells9(row), StringTable.EmbeddedString049())), 0, False) Then
+                    Dim licence As New BDLicenseInfo With {.UserID = Helpers.GetUserId1(_loginRequest), .LicenseID = Helpers.GetLicenseId1(info), .ApplicationID = Helpers.GetApplicationId3(info), .ApplicationVersion = Helpers.GetApplicationVersion3(info), .ApplicationRevision = Helpers.GetApplicationRevision2(info), .UsingLicenseID = Helpers.GetUsingLicenseId1(info), .LicenseForm = Helpers.GetLicenseForm(info)}
+                    Dim app As New LicenseData("", "") With {.ApplicationId = Helpers.GetApplicationId4(info), .ApplicationVersion = Helpers.GetApplicationVersion4(info)}
+                    licence.ApplicationName = Helpers.GetApplicationName3(info)
+                    For Each data As LicenseData In _appInfos
+                        If data.ApplicationId = Helpers.GetApplicationId5(info) AndAlso data.ApplicationVersion = Helpers.GetApplicationVersion5(info) Then
+                            For Each item As [Option] In data.Options
+                                licence.Options.Add(New [Option] With {.OptionID = Helpers.GetOptionId4(item)})
+                            Next
+                            Exit For
+                        End If
+                    Next
+                    request.LicenseInfos.Add(licence)
+                    apps.Add(app)
+                End If
+            End If
+        Next
+        ShowAnswer(request, apps)
+    End Sub
+
+    Private Sub ShowAnswer(ByVal request As BDLicenseRequest, ByVal apps As List(Of LicenseData))
+        Helpers.ShowMessage3(RequestLicense(request, apps), Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
+    ' Sends the request (BDLicenseRequest) and gives the message of its answer: the user ID, the
+    ' server's message, and for each application of the request (apps(i) is the application of
+    ' licence i) its name, and the reason where the server refuses it.
+    Private Function RequestLicense(ByVal request As BDLicenseRequest, ByVal apps As List(Of LicenseData)) As String
+        Dim login As BDLoginRequest = Helpers.GetLoginRequest(request)
         Dim cursor As Cursor = Helpers.GetCurrentCursor()
         Helpers.SetCurrentCursor(Helpers.GetWaitCursor())
         Helpers.ProcessEvents()
+        Dim response As BDLicenseResponse = Nothing
         Try
-            Dim login As BDLoginResponse = SendLicenseRequest(licenseInfo)
-            If login Is Nothing Then
-                _selectedCode = j.ri.WaitDialogText
-            Else
-                _selectedCode = Helpers.GetServerMessage1(login)
-            End If
-            ReturnStatusLabel.Text = _selectedCode
-            Helpers.ShowMessage2(_selectedCode, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Dim text As String = Helpers.SerializeLicenseRequest(request)
+            If Helpers.Reconnect2(j.ri) Then response = Helpers.DeserializeLicenseResponse(Helpers.SendLicenseRequest(Helpers.GetWebReferences(j.ri), text))
+        Catch ex As Exception
         Finally
             Helpers.SetCurrentCursor(cursor)
-            _isBusy = False
         End Try
-    End Sub
-
-    ' The login answer of the server, or Nothing when no server answers.
-    Private Function SendLicenseRequest(ByVal licenseInfo As Boolean) As BDLoginResponse
-        Dim request As New BDLicenseRequest()
-        request.LoginRequest = _loginRequest
-        Try
-            If Not Helpers.Reconnect2(j.ri) Then Return Nothing
-            Dim server As CommonLibrary.SCNetworkProtect.ServerIF = Helpers.GetWebReferences(j.ri)
-            Dim text As String = Helpers.SerializeLicenseRequest(request)
-            text = If(licenseInfo, server.BDLicenseInfo(text), Helpers.SendLicenseRequest(server, text))
-            Dim response As BDLicenseResponse = Helpers.DeserializeLicenseResponse(text)
-            If response Is Nothing Then Return Nothing
-            Dim login As BDLoginResponse = Helpers.GetLoginResponse1(response)
-            ' A database fault on the server's side: connect again for the next press.
-            If Helpers.GetSqlServerConnectionError(login) Then Helpers.ToBool2(Helpers.LoginReconnect(j.ri))
-            Return login
-        Catch ex As Exception
-            Return Nothing
-        End Try
+        If response Is Nothing Then Return j.ri.WaitDialogText
+        ' A database fault on the server's side: connect again for the next request.
+        If Helpers.GetSqlServerConnectionError(Helpers.GetLoginResponse1(response)) Then Helpers.ToBool2(Helpers.LoginReconnect(j.ri))
+        Dim length As Integer = Helpers.GetStringLength(Helpers.GetUserId3(login))
+        Dim message As String = Helpers.TrimText(Helpers.Substring1(Helpers.GetUserId4(login), 0, length))
+        Dim loggedIn As Boolean = Helpers.GetLoginStatus(Helpers.GetLoginResponse2(response))
+        If Helpers.CompareStrings(Helpers.GetServerMessage1(Helpers.GetLoginResponse3(response)), "", False) <> 0 Then
+            message = Helpers.ConcatStrings1(message, vbCrLf)
+            message = Helpers.ConcatStrings2(message, Helpers.GetServerMessage2(Helpers.GetLoginResponse4(response)))
+        End If
+        If Not loggedIn Then Return message
+        For index As Integer = 0 To apps.Count - 1
+            Dim licence As BDLicenseInfo = request.LicenseInfos(index)
+            For Each code As LicenseCode In response.LicenseCodes
+                If Helpers.GetLicenseCodeApplicationId(code) = apps(index).ApplicationId AndAlso Helpers.GetLicenseCodeVersion(code) = apps(index).ApplicationVersion Then
+                    If Helpers.GetLicenseCodeStatus(code) Then
+                        message = Helpers.ConcatStrings4(Helpers.ConcatStrings3(message, vbCrLf), Helpers.GetApplicationName4(licence))
+                    Else
+                        message = Helpers.ConcatStrings7(Helpers.ConcatStrings6(message, vbCrLf), Helpers.GetApplicationName6(licence))
+                        message = Helpers.ConcatThreeStrings(message, ": ", Helpers.GetLicenseCodeServerMessage(code))
+                    End If
+                End If
+            Next
+        Next
+        Return message
     End Function
 
 End Class

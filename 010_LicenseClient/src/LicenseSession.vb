@@ -57,4 +57,53 @@ Friend Class LicenseSession
 
     End Sub
 
+    REM ----------------------------------------------------------------------
+    REM 機能  : ライセンス情報取得 (BDLicenseInfo)
+    REM 返り値: なし
+    REM 引き数: form - ライセンスフォーム, grid - そのタブのグリッド
+    REM 備考  : 拒否またはサーバー無応答のときはメッセージのみ
+    REM ----------------------------------------------------------------------
+    Friend Sub GetLicenseInfo(ByVal form As LicenseForm, ByVal grid As DataGridView)
+        Me.licenseFormData = form
+        Me.loginRequest = form._loginRequest
+        Dim request As New BDLicenseRequest()
+        request.LoginRequest = Me.loginRequest
+        Dim response As BDLicenseResponse = Nothing
+        Try
+            If j.ri.Reconnection() Then response = BDLicenseResponse.XmlDeserialize(j.ri.WebReferences.BDLicenseInfo(request.XmlSerialize()))
+        Catch ex As Exception
+        End Try
+        If response Is Nothing Then
+            MessageBox.Show(j.ri.WaitDialogText, form.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        ElseIf Not response.LoginResponse.Status Then
+            MessageBox.Show(response.LoginResponse.ServerMsg, form.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        Else
+            ShowLicenseList(response.LicenseInfos, grid)
+        End If
+    End Sub
+
+    REM ----------------------------------------------------------------------
+    REM 機能  : ライセンス一覧表示
+    REM 返り値: なし
+    REM 引き数: infos - 回答のライセンス一覧, grid - 表示するグリッド
+    REM 備考  : ライセンスごとに LicenseData 1件とグリッド1行。隠し列はライセンスの番号
+    REM ----------------------------------------------------------------------
+    Friend Sub ShowLicenseList(ByVal infos As List(Of BDLicenseInfo), ByVal grid As DataGridView)
+        Me.licenseInfoList = infos
+        Me.licenseFormData._licenseInfos = infos
+        Me.licenseFormData._appInfos = New List(Of LicenseData)
+        grid.Rows.Clear()
+        For index As Integer = 0 To infos.Count - 1
+            Dim info As BDLicenseInfo = infos(index)
+            Dim data As New LicenseData("", "")
+            data.ApplicationId = info.ApplicationID
+            data.Title = info.ApplicationName
+            data.ApplicationVersion = info.ApplicationVersion
+            data.FormType = CType(info.LicenseForm, Enums.LicenseFormEnum)
+            Me.licenseFormData.AddOptions(data, info.Options)
+            Me.licenseFormData._appInfos.Add(data)
+            grid.Rows.Add(False, info.ApplicationName, info.ApplicationID, info.ApplicationVersion, info.ApplicationRevision, info.LicenseID, info.UsingLicenseID, index)
+        Next
+    End Sub
+
 End Class

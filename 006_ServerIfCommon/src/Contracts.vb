@@ -64,6 +64,7 @@ End Class
 
 <Serializable()>
 Public Class BDLicenseInfo
+    Public UserID As String = ""
     Public ApplicationID As UInt16 = 0
     Public ApplicationVersion As Short = 0
     Public ApplicationName As String = ""
@@ -107,6 +108,7 @@ Public Class BDLicenseResponse
     Public ReturnCode As Integer = 0
     Public LoginResponse As New BDLoginResponse()
     Public LicenseInfos As New List(Of BDLicenseInfo)
+    Public LicenseCodes As New List(Of LicenseCode)
 
     Public Function XmlSerialize() As String
         Return XmlText.Serialize(Me)

@@ -87,4 +87,56 @@ Public Class SCPlicenseTests
         Assert.Equal(-3, CallPrivate(form, "getLicense", 0))
         Assert.True(shown.Result)
     End Sub
+    ' A second start while the first runs ends at once; the first's startNext takes its request.
+    ' The first's own request is settled first (logon left empty: "login stopped" is open), as
+    ' startNext waits while a request is pending. Both runs get the test's HOME, so their own HKCU.
+    <Fact>
+    Public Sub SecondStartHandsItsRequestToTheFirst()
+        Dim home As String = NewFolder()
+        Dim request As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "ArchiCAD", "SCP", "hwnd.txt")
+        Dim started As New List(Of Process)
+        Dim start = Function(exe As String, args As String) As Process
+                        Dim si As New ProcessStartInfo(Path.Combine(BinPath, exe), args) With {.UseShellExecute = False}
+                        si.EnvironmentVariables("HOME") = home
+                        started.Add(Process.Start(si))
+                        Return started.Last()
+                    End Function
+        Dim waitFor = Function(done As Func(Of Boolean)) As Boolean
+                          For attempt As Integer = 1 To 100
+                              If done() Then Return True
+                              Threading.Thread.Sleep(100)
+                          Next
+                          Return False
+                      End Function
+        Dim shown = Function(title As String) Xdotool("search --onlyvisible --name ""^" & title & "$""").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
+        Dim host = Sub()
+                       start("Archicad/Archicad", """" & Path.Combine(BinPath, "Archicad", "Archicad.exe") & """ 20")
+                       Assert.True(waitFor(Function() File.Exists(request)))
+                   End Sub
+        Try
+            File.Delete(request)
+            host()
+            Dim first As Process = start("SCPlicense/SCPlicense.exe", "")
+            Assert.True(PressEnterOn("SCPlicense Logon").Result)
+            Assert.True(waitFor(Function() shown("Error") = 1))
+
+            host()
+            Dim second As Process = start("SCPlicense/SCPlicense.exe", "")
+            Assert.True(second.WaitForExit(10000))
+            Assert.Equal(0, second.ExitCode)
+            Assert.True(waitFor(Function() Not File.Exists(request)))
+            Threading.Thread.Sleep(1000)
+            Assert.Equal(1, shown("Error"))
+            Assert.Equal(0, shown("SCPlicense Logon"))
+
+            Assert.True(PressEnterOn("Error").Result)
+            Assert.True(first.WaitForExit(30000))
+        Finally
+            For Each prc As Process In started
+                If Not prc.HasExited Then prc.Kill()
+                prc.WaitForExit()
+            Next
+            File.Delete(request)
+        End Try
+    End Sub
 End Class

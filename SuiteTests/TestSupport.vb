@@ -57,7 +57,7 @@ Module TestSupport
                         End Function)
     End Function
 
-    Private Function Xdotool(args As String) As String
+    Public Function Xdotool(args As String) As String
         Dim si As New ProcessStartInfo("xdotool", args)
         si.UseShellExecute = False
         si.RedirectStandardOutput = True

@@ -2,7 +2,8 @@ Imports System.Text
 Imports LicenseClient
 Imports Xunit
 
-' 010: the licence data, the registry record, and LicenseForm's get-new-info press.
+' 010: the licence data, the registry record, LicenseForm as InitializeComponent and Load build it,
+' and its get-new-info press.
 Public Class LicenseClientTests
 
     <Fact>
@@ -65,5 +66,48 @@ Public Class LicenseClientTests
         Assert.Contains("refused", form.ReturnStatusLabel.Text)
         Assert.Equal(0, form.GetAppGrid.Rows.Count)
         form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub FormIsBuiltWithItsTabsGridsListsAndSplits()
+        Using form As New LicenseForm()
+            form.Show()
+            Assert.Equal(New TabPage() {form.GetTab, form.ReturnTab}, form.MainTabs.TabPages.Cast(Of TabPage)().ToArray())
+            ' Every control of the form is placed on it, and on each tab no two shown controls overlap.
+            Dim controls As IEnumerable(Of Control) = GetType(LicenseForm).GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.DeclaredOnly) _
+                .Select(Function(field) TryCast(field.GetValue(form), Control)).Where(Function(ctl) ctl IsNot Nothing)
+            Assert.Equal(45, controls.Count())
+            Assert.All(controls, Sub(ctl) Assert.Same(form, ctl.FindForm()))
+            For Each page As TabPage In form.MainTabs.TabPages
+                form.MainTabs.SelectedTab = page
+                AssertNoOverlap(form)
+            Next
+            Assert.Same(form.ReturnListGroup, form.ReturnAppGrid.Parent)
+            Assert.Same(form.ReturnAppInfoSplit.Panel1, form.ReturnLicenseList.Parent)
+            Assert.Same(form.ReturnInfoHostPanel, form.ReturnInfoBrowser.Parent)
+            ' The grids as ConfigureGridColumns makes them, the two licence lists, the four splitters.
+            For Each grid As DataGridView In {form.GetAppGrid, form.AppDetailsGrid, form.ReturnAppGrid}
+                Assert.Equal(8, grid.Columns.Count)
+                Assert.IsType(Of DataGridViewCheckBoxColumn)(grid.Columns(0))
+                Assert.False(grid.Columns(7).Visible)
+            Next
+            For Each list As ListView In {form.GetLicenseInfoList, form.ReturnLicenseList}
+                Assert.Equal({"ColumnHeaderA", "ColumnHeaderB", "ColumnHeaderC"}, list.Columns.Cast(Of ColumnHeader)().Select(Function(column) column.Text))
+                Assert.Equal(View.Details, list.View)
+            Next
+            Assert.Equal({200, 200, 250, 250}, {form.MainGetSplit.SplitterDistance, form.MainReturnSplit.SplitterDistance,
+                                                form.GetAppInfoSplit.SplitterDistance, form.ReturnAppInfoSplit.SplitterDistance})
+            Assert.False(form.LicenseGetButton.Enabled OrElse form.LicenseReturnButton.Enabled)
+        End Using
+    End Sub
+
+    Private Sub AssertNoOverlap(parent As Control)
+        Dim shown As Control() = parent.Controls.Cast(Of Control)().Where(Function(ctl) ctl.Visible).ToArray()
+        For i As Integer = 0 To shown.Length - 1
+            For k As Integer = i + 1 To shown.Length - 1
+                Assert.False(shown(i).Bounds.IntersectsWith(shown(k).Bounds), shown(i).Name & " overlaps " & shown(k).Name)
+            Next
+            If TypeOf shown(i) Is Panel OrElse TypeOf shown(i) Is GroupBox OrElse TypeOf shown(i) Is SplitContainer OrElse TypeOf shown(i) Is TabControl Then AssertNoOverlap(shown(i))
+        Next
     End Sub
 End Class

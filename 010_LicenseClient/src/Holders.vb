@@ -105,6 +105,21 @@ Friend Module StringTable
     Friend Function EmbeddedString403() As String
         Return Space(20)
     End Function
+
+    ' The strings that LicenseForm's Load reads; the first commit keeps no holder for them. The two
+    ' compared texts differ (their own names), so both tabs stay; the others are numbers in pixels.
+    Friend Function LoadComparedText1() As String
+        Return "LoadComparedText1"
+    End Function
+    Friend Function LoadComparedText2() As String
+        Return "LoadComparedText2"
+    End Function
+    Friend Function LoadInfoSplitDistance() As String
+        Return "250"
+    End Function
+    Friend Function LoadListColumnWidth() As String
+        Return "80"
+    End Function
 End Module
 
 ''' <summary>

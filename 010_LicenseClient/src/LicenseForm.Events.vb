@@ -5,16 +5,49 @@ Partial Public Class LicenseForm
     Private _session As LicenseSession
 
     Private Sub LicenseForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ControlAccessors.SetControlVisible3(NameLabel, True)
+        ControlAccessors.SetFormIcon2(Me, ControlAccessors.GetCommonFormIcon())
+        ' Get and return wait for a checked row.
+        ControlAccessors.SetControlEnabled(LicenseGetButton, False)
+        ControlAccessors.SetControlEnabled2(LicenseReturnButton, False)
+        ' Only when the two compared strings agree are the get buttons hidden and the return tab removed.
+        If ControlAccessors.CompareStrings(StringTable.LoadComparedText1(), StringTable.LoadComparedText2(), False) = 0 Then
+            ControlAccessors.SetControlVisible22(GetAllCheckButton, False)
+            ControlAccessors.SetControlVisible32(GetUnCheckButton, False)
+            ControlAccessors.SetControlVisible4(LicenseGetButton, False)
+            ControlAccessors.RemoveTabPageAt(ControlAccessors.GetTabControlTabPages(MainTabs), 1)
+        End If
+        ControlAccessors.SelectControl(GetNewInfoButton)
+        ControlAccessors.SetControlLeft(NameLabel, ControlAccessors.GetControlWidth(MainTabs) - ControlAccessors.GetControlWidth2(NameLabel))
+        ControlAccessors.SetSplitterDistance(MainGetSplit, 200)
+        ControlAccessors.SetSplitterDistance2(MainReturnSplit, 200)
+        ControlAccessors.SetSplitterDistance3(GetAppInfoSplit, CInt(ControlAccessors.ConvertToDouble(StringTable.LoadInfoSplitDistance())))
+        ControlAccessors.SetSplitterDistance4(ReturnAppInfoSplit, 250)
         ConfigureGridColumns(GetAppGrid)
         ConfigureGridColumns(AppDetailsGrid)
         ConfigureGridColumns(ReturnAppGrid)
-        MainGetSplit.SplitterDistance = 480
-        MainReturnSplit.SplitterDistance = 480
+        ' The licence lists: the get tab's in details with grid lines; both with the same three columns.
+        Helpers.SetListFullRowSelect(GetLicenseInfoList, True)
+        Helpers.SetListGridLines(GetLicenseInfoList, True)
+        Helpers.SetListSorting(GetLicenseInfoList, SortOrder.None)
+        Helpers.SetListView2(GetLicenseInfoList, View.Details)
+        _columnHeaderA = New ColumnHeader()
+        _columnHeaderB = New ColumnHeader()
+        _columnHeaderC = New ColumnHeader()
+        Helpers.SetColumnHeaderText1(_columnHeaderA, "ColumnHeaderA")
+        Helpers.SetColumnHeaderWidth1(_columnHeaderA, 80)
+        Helpers.SetColumnHeaderText22(_columnHeaderB, "ColumnHeaderB")
+        Helpers.SetColumnHeaderWidth2(_columnHeaderB, 80)
+        Dim width As Double = Helpers.ParseDouble(StringTable.LoadListColumnWidth())
+        Helpers.SetColumnHeaderText32(_columnHeaderC, "ColumnHeaderC")
+        Helpers.SetColumnHeaderWidth3(_columnHeaderC, CInt(width))
+        Helpers.AddListColumns1(Helpers.GetListColumns1(GetLicenseInfoList), New ColumnHeader() {_columnHeaderA, _columnHeaderB, _columnHeaderC})
+        ' A column header belongs to one list only, so the return list takes copies of the three.
+        Helpers.AddListColumns2(Helpers.GetListColumns2(ReturnLicenseList), New ColumnHeader() {CType(_columnHeaderA.Clone(), ColumnHeader), CType(_columnHeaderB.Clone(), ColumnHeader), CType(_columnHeaderC.Clone(), ColumnHeader)})
         _session = New LicenseSession()
         _loginRequest = New BDLoginRequest()
         _loginRequest.UserID = Environment.UserName
         _licenseInfos = New List(Of BDLicenseInfo)
-        NameLabel.Text = Helpers.GetUserId1(_loginRequest)
         _isLoaded = True
     End Sub
 

@@ -1,5 +1,3 @@
-Imports System.Net
-Imports System.Net.Sockets
 Imports ClientDll_GB
 Imports ServerIfCommon
 Imports Xunit
@@ -8,57 +6,12 @@ Imports Xunit
 ' server of the test's own.
 Public Class ClientDllTests
 
-    ' A licence server of the test's own on 127.0.0.1 that the session is pointed at: it keeps the
-    ' request XML of each call and answers it with Answer(call name).
-    Private Class Listener
-        Implements IDisposable
-        Public ReadOnly Requests As New List(Of String)
-        Public Answer As Func(Of String, String)
-        Private ReadOnly http As New HttpListener()
-
-        Public Sub New(answer As Func(Of String, String))
-            Me.Answer = answer
-            Dim tcp As New TcpListener(IPAddress.Loopback, 0)
-            tcp.Start()
-            Dim url As String = "http://127.0.0.1:" & CType(tcp.LocalEndpoint, IPEndPoint).Port & "/"
-            tcp.Stop()
-            http.Prefixes.Add(url)
-            http.Start()
-            Task.Run(AddressOf Serve)
-            j.ri = New CommonLibrary.ClientServerConnect With {.ServerUrl1 = url}
-        End Sub
-
-        Private Sub Serve()
-            Dim soap As XNamespace = "http://schemas.xmlsoap.org/soap/envelope/", ns As XNamespace = "http://tempuri.org/"
-            Do
-                Dim context As HttpListenerContext
-                Try
-                    context = http.GetContext()
-                Catch ex As Exception
-                    Return
-                End Try
-                Dim body As String = ""
-                If context.Request.HttpMethod = "POST" Then
-                    Dim operation As XElement = XDocument.Load(context.Request.InputStream).Root.Elements().Last().Elements().First()
-                    Dim name As String = operation.Name.LocalName
-                    SyncLock Requests
-                        Requests.Add(operation.Value)
-                    End SyncLock
-                    body = New XDocument(New XElement(soap + "Envelope", New XElement(soap + "Body",
-                               New XElement(ns + (name & "Response"), New XElement(ns + (name & "Result"), Answer(name)))))).ToString()
-                    context.Response.ContentType = "text/xml; charset=utf-8"
-                End If
-                Dim data As Byte() = Text.Encoding.UTF8.GetBytes(body)
-                context.Response.OutputStream.Write(data, 0, data.Length)
-                context.Response.Close()
-            Loop
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            http.Close()
-            j.ri = Nothing
-        End Sub
-    End Class
+    ' A server of the test's own, that the session is pointed at.
+    Private Shared Function Serve(answer As Func(Of String, String)) As Listener
+        Dim server As New Listener(answer)
+        j.ri = New CommonLibrary.ClientServerConnect With {.ServerUrl1 = server.Url}
+        Return server
+    End Function
 
     ' The stand-in's refusal of a licence request.
     Private Shared Function Refusal(name As String) As String
@@ -104,9 +57,9 @@ Public Class ClientDllTests
 
     <Fact>
     Public Sub LicenseRequestSendsPasswordApplicationAndOptions()
-        Using server As New Listener(AddressOf Refusal)
+        Using server As Listener = Serve(AddressOf Refusal)
             Assert.Equal(-1, NewAccess().LicenseRequest())
-            Dim request As BDLicenseRequest = BDLicenseRequest.XmlDeserialize(server.Requests.Single())
+            Dim request As BDLicenseRequest = BDLicenseRequest.XmlDeserialize(server.Requests.Single().Value)
             Assert.Equal("alpha1", request.LoginRequest.Password)
             Assert.Equal(65002, CInt(request.LicenseInfos(0).ApplicationID))
             Assert.Equal({0, 20, 21}, request.LicenseInfos(0).Options.Select(Function(o) CInt(o.OptionID)))
@@ -115,7 +68,7 @@ Public Class ClientDllTests
 
     <Fact>
     Public Sub GrantFillsTheStateAndARefusalResetsIt()
-        Using server As New Listener(Function(name) If(name = "BDLicenseInfo", Grant(22), Grant(20, 21)))
+        Using server As Listener = Serve(Function(name) If(name = "BDLicenseInfo", Grant(22), Grant(20, 21)))
             Try
                 Dim access As ClientDllAccess = NewAccess()
                 Assert.Equal(1, access.LicenseRequest())

@@ -1,5 +1,3 @@
-Imports System.Net
-Imports System.Net.Sockets
 Imports System.Text
 Imports LicenseClient
 Imports ServerIfCommon
@@ -89,7 +87,7 @@ Public Class LicenseClientTests
 
     <Fact>
     Public Sub LicenceListFillsTheGridAndTheCheckEnablesGet()
-        Using server As New Listener()
+        Using server As Listener = NewListener()
             Dim form As LicenseForm = ListedForm(server)
             Assert.Equal(2, form.GetAppGrid.Rows.Count)
             Assert.Equal({"SCP", "SCP-R"}, form._appInfos.Select(Function(data) data.Title))
@@ -105,7 +103,7 @@ Public Class LicenseClientTests
 
     <Fact>
     Public Sub GetSendsTheCheckedLicence()
-        Using server As New Listener()
+        Using server As Listener = NewListener()
             Dim form As LicenseForm = ListedForm(server)
             form.GetAppGrid.Rows(0).Cells(0).Value = True
             Dim shown As Task(Of Boolean) = PressEnterOn(form.Text, 1)
@@ -122,7 +120,7 @@ Public Class LicenseClientTests
     ' names the application that the server refuses, with the reason.
     <Fact>
     Public Sub ReturnSendsTheLicenceAndTheAnswerNamesTheRefusal()
-        Using server As New Listener()
+        Using server As Listener = NewListener()
             Dim form As LicenseForm = ListedForm(server, False)
             form.ReturnAppGrid.Rows(1).Cells(0).Value = True
             Dim shown As Task(Of Boolean) = PressEnterOn(form.Text, 1)
@@ -165,59 +163,15 @@ Public Class LicenseClientTests
         Return response
     End Function
 
-    ' A licence server of the test's own on 127.0.0.1: it keeps the XML of each call's request and
-    ' answers BDLicenseInfo with TwoLicences and BDLicenseRequest with SCP granted, SCP-R refused.
-    Private Class Listener
-        Implements IDisposable
-        Public ReadOnly Url As String
-        Public ReadOnly Requests As New Concurrent.ConcurrentDictionary(Of String, String)
-        Private ReadOnly http As New HttpListener()
-
-        Public Sub New()
-            Dim probe As New TcpListener(IPAddress.Loopback, 0)
-            probe.Start()
-            Dim port As Integer = CType(probe.LocalEndpoint, IPEndPoint).Port
-            probe.Stop()
-            Url = "http://127.0.0.1:" & port & "/ServerIF.asmx"
-            http.Prefixes.Add("http://127.0.0.1:" & port & "/")
-            http.Start()
-            Task.Run(AddressOf Serve)
-        End Sub
-
-        Private Sub Serve()
-            Dim codes As New BDLicenseResponse()
-            codes.LoginResponse.Status = True
-            codes.LicenseCodes.Add(New LicenseCode With {.ApplicationID = 65001, .ApplicationVersion = 20, .Status = True})
-            codes.LicenseCodes.Add(New LicenseCode With {.ApplicationID = 65002, .ApplicationVersion = 20, .ServerMsg = "no seat"})
-            Dim answers As New Dictionary(Of String, String) From {{"BDLicenseInfo", TwoLicences().XmlSerialize()}, {"BDLicenseRequest", codes.XmlSerialize()}}
-            Dim soap As XNamespace = "http://schemas.xmlsoap.org/soap/envelope/"
-            Dim tempuri As XNamespace = "http://tempuri.org/"
-            While http.IsListening
-                Dim context As HttpListenerContext
-                Try
-                    context = http.GetContext()
-                Catch ex As Exception
-                    Return
-                End Try
-                Dim reply As String = "listener"
-                If context.Request.HttpMethod = "POST" Then
-                    Dim pXml As XElement = XDocument.Load(context.Request.InputStream).Descendants(tempuri + "pXml").Single()
-                    Dim name As String = pXml.Parent.Name.LocalName
-                    Requests(name) = pXml.Value
-                    reply = New XElement(soap + "Envelope", New XElement(soap + "Body", New XElement(tempuri + (name & "Response"), New XElement(tempuri + (name & "Result"), answers(name))))).ToString()
-                    context.Response.ContentType = "text/xml; charset=utf-8"
-                End If
-                Dim bytes As Byte() = Encoding.UTF8.GetBytes(reply)
-                context.Response.ContentLength64 = bytes.Length
-                context.Response.OutputStream.Write(bytes, 0, bytes.Length)
-                context.Response.Close()
-            End While
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            http.Stop()
-        End Sub
-    End Class
+    ' The test's own server: BDLicenseInfo answers TwoLicences, BDLicenseRequest grants SCP and
+    ' refuses SCP-R.
+    Private Shared Function NewListener() As Listener
+        Dim codes As New BDLicenseResponse()
+        codes.LoginResponse.Status = True
+        codes.LicenseCodes.Add(New LicenseCode With {.ApplicationID = 65001, .ApplicationVersion = 20, .Status = True})
+        codes.LicenseCodes.Add(New LicenseCode With {.ApplicationID = 65002, .ApplicationVersion = 20, .ServerMsg = "no seat"})
+        Return New Listener(Function(name) If(name = "BDLicenseInfo", TwoLicences(), codes).XmlSerialize())
+    End Function
 
     <Fact>
     Public Sub FormIsBuiltWithItsTabsGridsListsAndSplits()

@@ -1,4 +1,6 @@
 Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
 Imports Microsoft.Win32
 
 ' What the tests share: made folders, the built programs, private members and message boxes.
@@ -85,3 +87,54 @@ Module TestSupport
         Return Registry.LocalMachine.OpenSubKey(UninstallKey & key)
     End Function
 End Module
+
+' A licence server of the test's own on 127.0.0.1: it keeps the request XML of each call, by the
+' call's name, and answers it with Answer(call name).
+Public Class Listener
+    Implements IDisposable
+    Public ReadOnly Url As String
+    Public ReadOnly Requests As New Concurrent.ConcurrentDictionary(Of String, String)
+    Public Answer As Func(Of String, String)
+    Private ReadOnly http As New HttpListener()
+
+    Public Sub New(answer As Func(Of String, String))
+        Me.Answer = answer
+        Dim tcp As New TcpListener(IPAddress.Loopback, 0)
+        tcp.Start()
+        Url = "http://127.0.0.1:" & CType(tcp.LocalEndpoint, IPEndPoint).Port & "/"
+        tcp.Stop()
+        http.Prefixes.Add(Url)
+        http.Start()
+        Task.Run(AddressOf Serve)
+    End Sub
+
+    Private Sub Serve()
+        Dim soap As XNamespace = "http://schemas.xmlsoap.org/soap/envelope/", ns As XNamespace = "http://tempuri.org/"
+        Do
+            Dim context As HttpListenerContext
+            Try
+                context = http.GetContext()
+            Catch ex As Exception
+                Return
+            End Try
+            Dim body As String = ""
+            If context.Request.HttpMethod = "POST" Then
+                Dim operation As XElement = XDocument.Load(context.Request.InputStream).Root.Elements().Last().Elements().First()
+                Dim name As String = operation.Name.LocalName
+                Requests(name) = operation.Value
+                body = New XDocument(New XElement(soap + "Envelope", New XElement(soap + "Body",
+                           New XElement(ns + (name & "Response"), New XElement(ns + (name & "Result"), Answer(name)))))).ToString()
+                context.Response.ContentType = "text/xml; charset=utf-8"
+            End If
+            Dim data As Byte() = Text.Encoding.UTF8.GetBytes(body)
+            context.Response.OutputStream.Write(data, 0, data.Length)
+            context.Response.Close()
+        Loop
+    End Sub
+
+    ' The session's connection goes back to the settings' servers.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        http.Close()
+        ClientDll_GB.j.ri = Nothing
+    End Sub
+End Class

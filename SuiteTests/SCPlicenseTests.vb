@@ -108,7 +108,7 @@ Public Class SCPlicenseTests
                           Next
                           Return False
                       End Function
-        Dim shown = Function(title As String) Xdotool("search --onlyvisible --name ""^" & title & "$""").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
+        Dim shown = Function(title As String) VisibleWindows(title).Length
         Dim host = Sub()
                        start("Archicad/Archicad", """" & Path.Combine(BinPath, "Archicad", "Archicad.exe") & """ 20")
                        Assert.True(waitFor(Function() File.Exists(request)))

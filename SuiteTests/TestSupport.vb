@@ -47,7 +47,7 @@ Module TestSupport
         Return Task.Run(Function()
                             Dim pressed As String = ""
                             For attempt As Integer = 1 To 600
-                                Dim found As String() = Xdotool("search --onlyvisible --name ""^" & title & "$""").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+                                Dim found As String() = VisibleWindows(title)
                                 If pressed <> "" AndAlso Not found.Contains(pressed) Then Return True
                                 If found.Length > skip Then
                                     pressed = found(found.Length - 1)
@@ -59,7 +59,12 @@ Module TestSupport
                         End Function)
     End Function
 
-    Public Function Xdotool(args As String) As String
+    ' The X windows titled title that are shown.
+    Public Function VisibleWindows(title As String) As String()
+        Return Xdotool("search --onlyvisible --name ""^" & title & "$""").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+    End Function
+
+    Private Function Xdotool(args As String) As String
         Dim si As New ProcessStartInfo("xdotool", args)
         si.UseShellExecute = False
         si.RedirectStandardOutput = True

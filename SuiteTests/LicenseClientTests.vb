@@ -136,6 +136,27 @@ Public Class LicenseClientTests
         End Using
     End Sub
 
+    ' On each tab, check-all ticks every row of its grid and so enables get or return; uncheck unticks them all and disables it.
+    <Fact>
+    Public Sub CheckAllAndUncheckTickEveryRowOfTheirTab()
+        Using server As Listener = NewListener()
+            For Each getTab As Boolean In {True, False}
+                Dim form As LicenseForm = ListedForm(server, getTab)
+                Dim grid As DataGridView = If(getTab, form.GetAppGrid, form.ReturnAppGrid)
+                Dim button As Button = If(getTab, form.LicenseGetButton, form.LicenseReturnButton)
+                Dim checkAll As Button = If(getTab, form.GetAllCheckButton, form.ReturnAllCheckButton)
+                Dim uncheck As Button = If(getTab, form.GetUnCheckButton, form.ReturnUnCheckButton)
+                checkAll.PerformClick()
+                Assert.Equal({True, True}, grid.Rows.Cast(Of DataGridViewRow)().Select(Function(row) CBool(row.Cells(0).Value)))
+                Assert.True(button.Enabled)
+                uncheck.PerformClick()
+                Assert.Equal({False, False}, grid.Rows.Cast(Of DataGridViewRow)().Select(Function(row) CBool(row.Cells(0).Value)))
+                Assert.False(button.Enabled)
+                form.Dispose()
+            Next
+        End Using
+    End Sub
+
     ' The form, its licence list from the listener on the tab of get (or of return).
     Private Shared Function ListedForm(server As Listener, Optional getTab As Boolean = True) As LicenseForm
         Dim form As New LicenseForm()

@@ -101,6 +101,15 @@ Partial Public Class LicenseForm
         Helpers.SetControlEnabled1(If(sender Is GetAppGrid, LicenseGetButton, LicenseReturnButton), IsRowChecked(CType(sender, DataGridView)) AndAlso Helpers.Reconnect1(j.ri))
     End Sub
 
+    ' Check all and uncheck: the check box of every row of the button's tab's grid; the grid's
+    ' CellValueChanged then enables or disables get and return.
+    Private Sub CheckButton_Click(sender As Object, e As EventArgs) Handles GetAllCheckButton.Click, GetUnCheckButton.Click, ReturnAllCheckButton.Click, ReturnUnCheckButton.Click
+        Dim grid As DataGridView = If(sender Is GetAllCheckButton OrElse sender Is GetUnCheckButton, GetAppGrid, ReturnAppGrid)
+        For Each row As DataGridViewRow In grid.Rows
+            row.Cells(0).Value = sender Is GetAllCheckButton OrElse sender Is ReturnAllCheckButton
+        Next
+    End Sub
+
     Private Function IsRowChecked(ByVal grid As DataGridView) As Boolean
         For Each row As DataGridViewRow In Helpers.GetGridRows2(grid)
             If Helpers.CompareObjectsEqual2(Helpers.GetCellValue5(Helpers.GetCellAt2(Helpers.GetRowCells5(row), 0)), True, False) Then Return True

@@ -197,7 +197,9 @@ Public Class LicenseClientTests
     <Fact>
     Public Sub FormIsBuiltWithItsTabsGridsListsAndSplits()
         Using form As New LicenseForm()
+            Assert.False(form.IsLoaded)
             form.Show()
+            Assert.True(form.IsLoaded)
             Assert.Equal(New TabPage() {form.GetTab, form.ReturnTab}, form.MainTabs.TabPages.Cast(Of TabPage)().ToArray())
             ' Every control of the form is placed on it, and on each tab no two shown controls overlap.
             Dim controls As IEnumerable(Of Control) = GetType(LicenseForm).GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.DeclaredOnly) _

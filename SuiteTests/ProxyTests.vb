@@ -14,6 +14,11 @@ Public Class ProxyTests
         settings.LoadSettings(enabled, host, scheme, excluded, auto, detect, user, pw, domain, description)
         Assert.Equal({"True", "h", "8080", "x", "a", "True", "u", "p", "d", "desc"},
                      {enabled.ToString(), host, scheme, excluded, auto, detect.ToString(), user, pw, domain, description})
+        ' The two password values are stored encrypted, not as their text.
+        Using raw As RegistryKey = Registry.CurrentUser.OpenSubKey(settings.KeyPath)
+            Assert.NotEqual(Text.Encoding.UTF8.GetBytes("a"), Assert.IsType(Of Byte())(raw.GetValue("iu")))
+            Assert.NotEqual(Text.Encoding.UTF8.GetBytes("p"), Assert.IsType(Of Byte())(raw.GetValue("ix")))
+        End Using
         settings.SaveSettings(False, "h", "8080", "x", "a", False)
         settings.LoadSettings(enabled, host, scheme, excluded, auto, detect, user, pw, domain, description)
         Assert.False(enabled)

@@ -78,6 +78,31 @@ Public Class SCPlicenseTests
         window.Close() : other.Close()
     End Sub
 
+    ' startNext takes a second window's request on the form's own thread, where the label changes.
+    <Fact>
+    Public Sub StartNextTakesTheRequestOnTheFormsThread()
+        Dim folder As String = NewFolder()
+        SetField(form, "strAppPath", folder)
+        Dim window As New Form With {.Text = "SCP"}
+        window.Show()
+        Application.DoEvents()
+        File.WriteAllText(Path.Combine(folder, "hwnd.txt"), Hex(window.Handle.ToInt64()) & ",20")
+        form.lblMessage.Text = "waiting"
+        Dim threads As New List(Of Integer)
+        AddHandler form.lblMessage.TextChanged, Sub() threads.Add(Threading.Thread.CurrentThread.ManagedThreadId)
+        Assert.NotEqual(IntPtr.Zero, form.Handle)
+        form.startNext()
+        For attempt As Integer = 1 To 50
+            Application.DoEvents()
+            If CStr(GetField(form, "strNewHandle")) = "" Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.Equal({Threading.Thread.CurrentThread.ManagedThreadId}, threads)
+        Dim requestors As Collection = CType(CType(GetField(form, "lstWindowHandle"), Array).GetValue(0), Collection)
+        Assert.True(requestors.Contains(window.Handle.ToInt64().ToString()))
+        window.Close()
+    End Sub
+
     <Fact>
     Public Sub GetLicenseShowsTheRefusal()
         SetField(form, "strID", "user")

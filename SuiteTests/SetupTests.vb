@@ -31,7 +31,7 @@ Public Class SetupTests
         Assert.Contains("Build=20240101", File.ReadAllLines(Path.Combine(target, "App", "setting.ini")))
         Using entry As RegistryKey = UninstallEntry(key)
             Assert.Equal(key, entry.GetValue("DisplayName"))
-            Assert.Equal(target & "/App\uninstall.exe /Remove", entry.GetValue("UninstallString"))
+            Assert.Equal("""" & target & "/App\uninstall.exe"" /Remove", entry.GetValue("UninstallString"))
         End Using
         Assert.Equal("app.0", Registry.ClassesRoot.OpenSubKey("." & key).GetValue(""))
     End Sub
@@ -42,6 +42,13 @@ Public Class SetupTests
         Assert.Equal(3, Run(Path.Combine(folder, "setup.exe")))
         File.WriteAllText(Path.Combine(folder, "setup.ini"), File.ReadAllText(Path.Combine(folder, "setup.ini")).Replace("admin=True", "admin=False"))
         Assert.Equal(1, Run(Path.Combine(folder, "setup.exe")))
+        ' No silent key: code 1 from setup itself, where a crash would end with code 1 too under Mono.
+        File.WriteAllText(Path.Combine(folder, "setup.ini"), File.ReadAllText(Path.Combine(folder, "setup.ini")).Replace("admin=False", "admin=True").Replace("silent=True", ""))
+        Using prc As Process = Process.Start(New ProcessStartInfo(Path.Combine(folder, "setup.exe")) With {.UseShellExecute = False, .RedirectStandardError = True})
+            Assert.DoesNotContain("Exception", prc.StandardError.ReadToEnd())
+            prc.WaitForExit()
+            Assert.Equal(1, prc.ExitCode)
+        End Using
     End Sub
 
     <Fact>

@@ -212,7 +212,8 @@ Public Class frmMain
 				If (Me.Visible = True) Then
 					Me.WindowState = FormWindowState.Minimized
 				End If
-				Task.Run(Sub()
+				' The request is taken on the form's own thread, as the timer and the label are.
+				Me.BeginInvoke(New MethodInvoker(Sub()
 							 Dim lngIndex As Integer = 0
 							 Do
 								 Select Case lstLicense(lngIndex).lngOptionRank
@@ -311,7 +312,7 @@ Public Class frmMain
 							 strNewHandle = ""
 							 makeLabel()
 							 blnSendEvent = True
-						 End Sub)
+						 End Sub))
 				Exit Sub
 			End If
 		Loop

@@ -41,9 +41,13 @@ Public Class frmMain
         End If
 
         ' These values are converted to Boolean, so the ini must hold text such as "True", "False"
-        ' or a number.
-        blnSilent = strGetIniParameter(strIniPath, "system", "silent", "")
-        blnAdmin = strGetIniParameter(strIniPath, "system", "admin", "")
+        ' or a number; a missing or other value ends setup with code 1.
+        Try
+            blnSilent = strGetIniParameter(strIniPath, "system", "silent", "")
+            blnAdmin = strGetIniParameter(strIniPath, "system", "admin", "")
+        Catch ex As InvalidCastException
+            ' blnAdmin is left False, so the check below ends setup with code 1.
+        End Try
         If (Not blnAdmin) Then
             lngExitCode = 1
             Me.Close()
@@ -111,6 +115,8 @@ Public Class frmMain
         Next
         blnAssociation = regAssociation()
         Call makeUninstallInfo(lstSTpath)
+        ' makeUninstallInfo has closed setup with code 3 when the exist file is missing.
+        If (lngExitCode <> 0) Then Exit Sub
 
         Call blnWriteIniParameter(strPath & "setting.ini", "System", "Build", strBuild)
 
@@ -238,6 +244,8 @@ Public Class frmMain
 
         Dim strk = strGetIniParameter(strIniPath, "uninstall", "RegKey", "")
         Call blnWriteIniParameter(strINF, "registry", "key", strk)
+        ' Without a RegKey no uninstall entry is made, rather than writing onto the Uninstall key itself.
+        If (strk = "") Then Return False
         Dim regKey As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\Wow6432Node\Microsoft\Windows\CurrentVersion\Uninstall\" & strk)
         If (regKey Is Nothing) Then
             Return False
@@ -248,7 +256,7 @@ Public Class frmMain
         ' strPath ends with "\" because strFolder does, so dropping the last character gives the
         ' folder path without it.
         regKey.SetValue("InstallLocation", Mid(strPath, 1, strPath.Length - 1))
-        regKey.SetValue("UninstallString", strPath & "uninstall.exe /Remove")
+        regKey.SetValue("UninstallString", """" & strPath & "uninstall.exe"" /Remove")
         regKey.Close()
         Return True
     End Function

@@ -475,9 +475,11 @@ Public Class frmMain
             strKey = "SCPforAC" & strARCHICAD
             If intNo > 1 Then strKey = strKey & "(" & intNo.ToString & ")"
 
-            If Registry.LocalMachine.OpenSubKey("SOFTWARE\Wow6432Node\Microsoft\Windows\CurrentVersion\Uninstall\" & strKey, False) Is Nothing Then
+            Dim rk As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Wow6432Node\Microsoft\Windows\CurrentVersion\Uninstall\" & strKey, False)
+            If rk Is Nothing Then
                 Exit Do
             End If
+            rk.Close()
             intNo += 1
         Loop While intNo <= 1000
 
@@ -497,6 +499,7 @@ Public Class frmMain
         If rlm Is Nothing Then
             Return ""
         End If
+        rlm.Close()
 
         Return strKey
     End Function

@@ -169,7 +169,7 @@ Public Class frmMain
         ' A same-or-newer install asks the user, or in silent mode proceeds only with force=TRUE.
         If blnForceSet = True Then
             If blnSilent = False Then
-                If MsgBox("新しいBuild（" & tmpstr & "）がインストール済みです。" & vbCrLf & "インストールを開始しますか？", MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "確認") <> MsgBoxResult.Yes Then
+                If MsgBox("新しいBuild（" & tmpstr & "）がインストール済みです。" & vbCrLf & "インストールを開始しますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "確認") <> MsgBoxResult.Yes Then
                     Return False
                 End If
             Else
@@ -179,19 +179,23 @@ Public Class frmMain
             End If
         Else
             If blnSilent = False Then
-                If MsgBox("インストールを開始しますか？", MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "確認") <> MsgBoxResult.Yes Then
+                If MsgBox("インストールを開始しますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "確認") <> MsgBoxResult.Yes Then
                     Return False
                 End If
             End If
         End If
 
         If System.IO.Directory.Exists(tmpPath) = False Then
-            System.IO.Directory.CreateDirectory(tmpPath)
-            downFolderAcLevel(tmpPath)
+            Try
+                System.IO.Directory.CreateDirectory(tmpPath)
+                downFolderAcLevel(tmpPath)
+            Catch ex As Exception
+            End Try
             System.Windows.Forms.Application.DoEvents()
         End If
-        ' Checked again after the create attempt. If the folder is still missing the path is
-        ' refused and the box is unlocked so another can be chosen.
+        ' Checked again after the create attempt, which fails on a missing drive or a bad name. If
+        ' the folder is still missing the path is refused and the box is unlocked so another can be
+        ' chosen.
         If System.IO.Directory.Exists(tmpPath) = False Then
             If blnSilent = False Then
                 MsgBox("指定されたインストール先が不正です。", MsgBoxStyle.Critical, "Error")
@@ -208,6 +212,7 @@ Public Class frmMain
         ' back.
         blnWriteIniParameter(strIniPath, "system", "path", tmpPath)
         blnWriteIniParameter(strIniPath, "system", "folder", strFolder)
+        Dim strIniSilent As String = strGetIniParameter(strIniPath, "system", "silent", "")
         blnWriteIniParameter(strIniPath, "system", "silent", blnSilent.ToString)
         blnWriteIniParameter(strIniPath, "system", "admin", blnAdmin.ToString)
 
@@ -224,15 +229,19 @@ Public Class frmMain
         Me.Enabled = False
         Dim exwait As Integer = 0
         Try
-            Dim proc As System.Diagnostics.Process = System.Diagnostics.Process.Start(cmdLine)
-            System.Windows.Forms.Application.DoEvents()
-            proc.WaitForExit()
-            exwait = proc.ExitCode
+            Using proc As System.Diagnostics.Process = System.Diagnostics.Process.Start(cmdLine)
+                System.Windows.Forms.Application.DoEvents()
+                proc.WaitForExit()
+                exwait = proc.ExitCode
+            End Using
 
         Catch ex As System.ComponentModel.Win32Exception
             MsgBox(ex.Message.ToString)
             Me.Enabled = True
             Return False
+        Finally
+            ' The ini gets its own silent value back, so a /SILENT run leaves later starts as they were.
+            blnWriteIniParameter(strIniPath, "system", "silent", strIniSilent)
         End Try
         Me.Enabled = True
 
@@ -329,9 +338,9 @@ Public Class frmMain
             End If
         End If
         tmpstr = strGetIniParameter(tmpPath, "install", "name", "")
-        If MsgBox("「" & tmpstr & "」をアンインストールしますか？", MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "確認") <> MsgBoxResult.Yes Then Exit Sub
+        If MsgBox("「" & tmpstr & "」をアンインストールしますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "確認") <> MsgBoxResult.Yes Then Exit Sub
         ' Two confirmations are required before uninstalling.
-        If MsgBox("本当に「" & tmpstr & "」をアンインストールしますか？", MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "再確認") <> MsgBoxResult.Yes Then Exit Sub
+        If MsgBox("本当に「" & tmpstr & "」をアンインストールしますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "再確認") <> MsgBoxResult.Yes Then Exit Sub
 
         ' The uninstaller is copied next to the launcher and run from there, not from the folder
         ' it removes.
@@ -350,10 +359,11 @@ Public Class frmMain
         Me.Enabled = False
         Dim exwait As Integer = 0
         Try
-            Dim proc As System.Diagnostics.Process = System.Diagnostics.Process.Start(cmdLine)
-            System.Windows.Forms.Application.DoEvents()
-            proc.WaitForExit()
-            exwait = proc.ExitCode
+            Using proc As System.Diagnostics.Process = System.Diagnostics.Process.Start(cmdLine)
+                System.Windows.Forms.Application.DoEvents()
+                proc.WaitForExit()
+                exwait = proc.ExitCode
+            End Using
 
         Catch ex As System.ComponentModel.Win32Exception
             MsgBox(ex.Message.ToString)

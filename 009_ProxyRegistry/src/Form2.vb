@@ -19,7 +19,8 @@ Public Class Form2
     End Sub
 
     Private Sub from_closing(ByVal sender As Object, ByVal e As EventArgs) Handles BtnEnd.Click, MyBase.FormClosing
-        Me.Close()
+        ' From FormClosing the form is already closing, and Close would raise FormClosing again.
+        If Not TypeOf e Is FormClosingEventArgs Then Me.Close()
     End Sub
 
 

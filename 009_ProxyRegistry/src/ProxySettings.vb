@@ -1,6 +1,8 @@
 Option Explicit On
 Imports System.Runtime.InteropServices
 Imports Microsoft.Win32
+Imports System.Security.Cryptography
+Imports System.Text
 
 Public Class ProxySettings
     Private cj As String
@@ -27,21 +29,22 @@ Public Class ProxySettings
             o.SetValue(Strings2.iq(), CStr(host), RegistryValueKind.String)
             o.SetValue(Strings2.ir(), CStr(scheme), RegistryValueKind.String)
             o.SetValue(Strings2.it(), CStr(excludedHosts), RegistryValueKind.String)
-            o.SetValue(Strings2.iu(), CStr(autoConfigUrl), RegistryValueKind.String)
+            ' ProxySettingsForm and Form2 pass their password box here, so it is kept encrypted for the user.
+            o.SetValue(Strings2.iu(), Protect(autoConfigUrl), RegistryValueKind.Binary)
             o.SetValue(Strings2.iv(), CInt(autoDetect), RegistryValueKind.DWord)
 
             If username = "" Then
                 Try
-                    o.DeleteValue(Strings2.iw())
-                    o.DeleteValue(Strings2.ix())
-                    o.DeleteValue(Strings2.iy())
-                    o.DeleteValue(Strings2.iz())
-                    o.DeleteValue(Strings2.io())
+                    o.DeleteValue(Strings2.iw(), False)
+                    o.DeleteValue(Strings2.ix(), False)
+                    o.DeleteValue(Strings2.iy(), False)
+                    o.DeleteValue(Strings2.iz(), False)
+                    o.DeleteValue(Strings2.io(), False)
                 Catch ex As Exception
                 End Try
             Else
                 o.SetValue(Strings2.iw(), CStr(username), RegistryValueKind.String)
-                o.SetValue(Strings2.ix(), CStr(password), RegistryValueKind.String)
+                o.SetValue(Strings2.ix(), Protect(password), RegistryValueKind.Binary)
                 o.SetValue(Strings2.iy(), CStr(domain), RegistryValueKind.String)
                 o.SetValue(Strings2.iz(), CStr(description), RegistryValueKind.String)
             End If
@@ -62,7 +65,7 @@ Public Class ProxySettings
         Dim subkeyNames As String()
 
         Dim o As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser
-        Dim key As RegistryKey = o.OpenSubKey(KeyPath, True)
+        Dim key As RegistryKey = o.OpenSubKey(KeyPath)
 
         If key Is Nothing Then
             key = o.CreateSubKey(KeyPath)
@@ -72,10 +75,10 @@ Public Class ProxySettings
         host = CStr(key.GetValue(Strings2.iq()))
         scheme = CStr(key.GetValue(Strings2.ir()))
         excludedHosts = CStr(key.GetValue(Strings2.it()))
-        autoConfigUrl = CStr(key.GetValue(Strings2.iu()))
+        autoConfigUrl = Unprotect(key.GetValue(Strings2.iu()))
         autoDetect = CBool(key.GetValue(Strings2.iv()))
         username = CStr(key.GetValue(Strings2.iw()))
-        password = CStr(key.GetValue(Strings2.ix()))
+        password = Unprotect(key.GetValue(Strings2.ix()))
         domain = CStr(key.GetValue(Strings2.iy()))
         description = CStr(key.GetValue(Strings2.iz()))
         mode = CInt(key.GetValue(Strings2.io()))
@@ -83,6 +86,7 @@ Public Class ProxySettings
         subkeyNames = key.GetSubKeyNames()
         For Each subkey In subkeyNames
         Next subkey
+        key.Close()
 
 
     End Sub
@@ -118,6 +122,7 @@ Public Class ProxySettings
         Else
             IsUnset = CBool(key.GetValue(Strings2.im()))
         End If
+        key.Close()
 
 
     End Function
@@ -130,6 +135,17 @@ Public Class ProxySettings
             If Not o Is Nothing Then o.Dispose()
         End Try
     End Sub
+
+    ' The passwords are kept with the Windows data protection of the current user.
+    Private Shared Function Protect(ByVal text As String) As Byte()
+        Return ProtectedData.Protect(Encoding.UTF8.GetBytes(text), Nothing, DataProtectionScope.CurrentUser)
+    End Function
+
+    Private Shared Function Unprotect(ByVal value As Object) As String
+        ' A value saved as text before the passwords were encrypted is read as it is.
+        If Not TypeOf value Is Byte() Then Return CStr(value)
+        Return Encoding.UTF8.GetString(ProtectedData.Unprotect(CType(value, Byte()), Nothing, DataProtectionScope.CurrentUser))
+    End Function
 
 #Region "Structure Settings"
     Public Structure SettingsSnapshot

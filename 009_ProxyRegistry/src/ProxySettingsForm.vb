@@ -17,13 +17,14 @@ Public Class ProxySettingsForm
     '離れ際の処理
     Private Sub ProxySetForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
 
-        ' Scheme, ExcludedHosts and AutoConfigUrl hold port, user name and password, as loaded in
-        ' MyDspSet. ChkUserAuth is not compared, so changing only it closes without asking.
+        ' Scheme, ExcludedHosts and AutoConfigUrl hold port, user name and password, and AutoDetect
+        ' holds ChkUserAuth, as loaded in MyDspSet.
         If (MyOldSetting.IsEnabled <> Me.ChkProxyUse.Checked _
             Or MyOldSetting.Host <> Me.TxtAddress.Text _
             Or MyOldSetting.Scheme <> Me.TxtPort.Text _
             Or MyOldSetting.ExcludedHosts <> Me.TxtUserName.Text _
-            Or MyOldSetting.AutoConfigUrl <> Me.TxtPassword.Text) _
+            Or MyOldSetting.AutoConfigUrl <> Me.TxtPassword.Text _
+            Or MyOldSetting.AutoDetect <> Me.ChkUserAuth.Checked) _
             AndAlso MessageBox.Show(AppResources.velvimexDspProxyCancel, Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
             ' Answering No keeps the form open; with no changes the question is never shown.
             e.Cancel = True
@@ -59,6 +60,7 @@ Public Class ProxySettingsForm
         MyOldSetting.Scheme = Me.TxtPort.Text
         MyOldSetting.ExcludedHosts = Me.TxtUserName.Text
         MyOldSetting.AutoConfigUrl = Me.TxtPassword.Text
+        MyOldSetting.AutoDetect = Me.ChkUserAuth.Checked
 
     End Sub
 

@@ -95,7 +95,7 @@ Partial Public Class LicenseForm
 
     Friend ReadOnly Property IsLoaded() As Boolean
         Get
-            Return _canReturn
+            Return _isLoaded
         End Get
     End Property
 

@@ -65,7 +65,7 @@ Public Class ProxySettings
         Dim subkeyNames As String()
 
         Dim o As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser
-        Dim key As RegistryKey = o.OpenSubKey(KeyPath)
+        Dim key As RegistryKey = o.OpenSubKey(KeyPath, True)
 
         If key Is Nothing Then
             key = o.CreateSubKey(KeyPath)

@@ -208,8 +208,8 @@ Public Class frmMain
         ' The previous install is removed before the settings are written and setup.exe starts.
         deletePreInstall()
 
-        ' Boolean.ToString writes "True"/"False", which Load's UCase comparison with "TRUE" reads
-        ' back.
+        ' Boolean.ToString writes "True"/"False", which setup.exe reads. Load's UCase comparison with
+        ' "TRUE" reads admin back; silent gets the ini's own value again once setup.exe has ended.
         blnWriteIniParameter(strIniPath, "system", "path", tmpPath)
         blnWriteIniParameter(strIniPath, "system", "folder", strFolder)
         Dim strIniSilent As String = strGetIniParameter(strIniPath, "system", "silent", "")

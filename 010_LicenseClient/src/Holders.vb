@@ -105,13 +105,13 @@ Friend Module StringTable
     Friend Function EmbeddedString403() As String
         Return Space(20)
     End Function
-    ' Licence get's message for a licence in use: the removed code's string, whose number is lost.
+    ' Licence get's message for a licence in use.
     Friend Function LicenseInUseText() As String
         Return "LicenseInUseText"
     End Function
 
-    ' The strings that LicenseForm's Load reads; the first commit keeps no holder for them. The two
-    ' compared texts differ (their own names), so both tabs stay; the others are numbers in pixels.
+    ' The strings that LicenseForm's Load reads. The two compared texts differ (their own names), so
+    ' both tabs stay; the others are numbers in pixels.
     Friend Function LoadComparedText1() As String
         Return "LoadComparedText1"
     End Function
@@ -129,8 +129,8 @@ End Module
 ''' <summary>
 ''' Where the licence server is (I and j: server URLs 1 and 2 of the application config's
 ''' appSettings ServerUrl1 and ServerUrl2; M: the build tag), and the reversible encoding that
-''' SecretEntry stores its values with: the bytes are mixed with the key xb &amp; xa and written
-''' as Base64.
+''' SecretEntry stores its values with: the bytes are mixed with the key PasswordMode &amp; Password
+''' and written as Base64.
 ''' </summary>
 Friend Class D
     Friend Shared ReadOnly Property I As String
@@ -149,36 +149,32 @@ Friend Class D
         End Get
     End Property
 
-    Friend Enum aq
-        ggc = 0
+    Friend Enum EncodingMode
+        KeyMix = 0
     End Enum
 
-    Friend xa As String = ""
-    Friend xb As String = ""
+    Friend Password As String = ""
+    Friend PasswordMode As String = ""
 
-    ' ggc is the only encoding there is, so the mode chooses nothing.
-    Friend Sub New(ByVal mode As aq)
+    ' KeyMix is the only encoding there is, so the mode chooses nothing.
+    Friend Sub New(ByVal mode As EncodingMode)
     End Sub
 
-    ' bytes to text
-    Friend Function jr(ByVal bytes As Byte()) As String
+    Friend Function EncodeBytes(ByVal bytes As Byte()) As String
         Return Convert.ToBase64String(Mix(bytes))
     End Function
-    ' text to text
-    Friend Function js(ByVal text As String) As String
-        Return jr(System.Text.Encoding.UTF8.GetBytes(If(text, "")))
+    Friend Function EncodeText(ByVal text As String) As String
+        Return EncodeBytes(System.Text.Encoding.UTF8.GetBytes(If(text, "")))
     End Function
-    ' text to bytes
-    Friend Function acr(ByVal text As String) As Byte()
+    Friend Function DecodeBytes(ByVal text As String) As Byte()
         Return Mix(Convert.FromBase64String(text))
     End Function
-    ' text to text
-    Friend Function jt(ByVal text As String) As String
-        Return System.Text.Encoding.UTF8.GetString(acr(text))
+    Friend Function DecodeText(ByVal text As String) As String
+        Return System.Text.Encoding.UTF8.GetString(DecodeBytes(text))
     End Function
 
     Private Function Mix(ByVal bytes As Byte()) As Byte()
-        Dim key As Byte() = System.Text.Encoding.UTF8.GetBytes(xb & xa)
+        Dim key As Byte() = System.Text.Encoding.UTF8.GetBytes(PasswordMode & Password)
         Dim result As Byte() = CType(bytes.Clone(), Byte())
         If key.Length = 0 Then Return result
         For n As Integer = 0 To result.Length - 1
@@ -196,21 +192,15 @@ Friend NotInheritable Class BytesTools
     End Sub
 End Class
 
-Friend NotInheritable Class Validation
-    Friend Shared Function IsNumeric(ByVal text As String) As Boolean
-        Return Information.IsNumeric(text)
-    End Function
-End Class
-
 Partial Friend Class RegistryRecord
     ' The constructor's set-up: no pending changes, empty user data, this machine and user.
-    Private Sub ez()
+    Private Sub ClearChanges()
         _changedFields = 0
     End Sub
-    Private Sub acf()
+    Private Sub ClearUserData()
         Reset()
     End Sub
-    Private Sub ach()
+    Private Sub SetHostAndUser()
         HostName = Environment.MachineName
         UserLabel = Environment.UserName
     End Sub

@@ -139,13 +139,13 @@ Partial Friend Class RegistryRecord
         _changedFields = _changedFields Or CInt(2 ^ field)
     End Sub
     Friend Sub New(ByVal productCodeText As String, ByVal productVersionText As String)
-        ez()
+        ClearChanges()
         '初期化
         ProductCode = productCodeText
         ProductVersion = productVersionText
 
-        Me.acf()
-        Me.ach()
+        Me.ClearUserData()
+        Me.SetHostAndUser()
     End Sub
 #Region "レジストリに書き込む"
 
@@ -462,7 +462,7 @@ Partial Friend Class RegistryRecord
                 '最終項目を取得
                 'ライセンス本体有効期限	.AAAA.Admin
                 'ライセンス本体製品キー	.AAAA.Admin.AccessControl
-                If Validation.IsNumeric(parts(parts.Length - 1)) Then
+                If IsNumeric(parts(parts.Length - 1)) Then
                     Dim lastPart As String = parts(parts.Length - 1)
                     Dim numbers As String() = lastPart.Split("."c)
                     ' Only the text before the first '.' is converted. CUShort throws
@@ -852,15 +852,15 @@ Partial Friend Class RegistryRecord
                     Dim storedText As String
                     Dim stateBytes As Byte()
 
-                    Dim cipher As New D(D.aq.ggc)
+                    Dim cipher As New D(D.EncodingMode.KeyMix)
                     ' These two settings must match the ones Save assigns before writing, or
                     ' the stored strings will not read back.
-                    cipher.xb = _passwordMode
-                    cipher.xa = _passwordRaw
+                    cipher.PasswordMode = _passwordMode
+                    cipher.Password = _passwordRaw
 
                     Try
                         storedText = CStr(key.GetValue(StringTable.EmbeddedString360))
-                        stateBytes = cipher.acr(storedText)
+                        stateBytes = cipher.DecodeBytes(storedText)
                     Catch
                         Return False
 
@@ -874,7 +874,7 @@ Partial Friend Class RegistryRecord
                         storedText = CStr(key.GetValue(StringTable.EmbeddedString361))
                         ' Setting Text through the property marks it changed, so a later Save
                         ' writes the value back even if nothing else was edited.
-                        Text = cipher.jt(storedText)
+                        Text = cipher.DecodeText(storedText)
                     Catch
                         Return False
 
@@ -892,15 +892,15 @@ Partial Friend Class RegistryRecord
                 If _changedFields = Nothing And _flag = Nothing Then Exit Sub
 
                 Dim stateBytes As Byte() = ToBytes() 'キーを作成する
-                Dim cipher As D = New D(D.aq.ggc)
+                Dim cipher As D = New D(D.EncodingMode.KeyMix)
                 Dim encodedState As String
-                cipher.xb = _passwordMode
-                cipher.xa = _passwordRaw
+                cipher.PasswordMode = _passwordMode
+                cipher.Password = _passwordRaw
 
 
                 Dim encodedText As String
-                encodedState = cipher.jr(stateBytes)
-                encodedText = cipher.js(Text)
+                encodedState = cipher.EncodeBytes(stateBytes)
+                encodedText = cipher.EncodeText(Text)
 
                 Using key As Microsoft.Win32.RegistryKey = CreateKey(_keyPath, HiveKind.CurrentUser)
                     key.SetValue(StringTable.EmbeddedString360, encodedState, Microsoft.Win32.RegistryValueKind.String)

@@ -52,13 +52,13 @@ Friend Class LicenseData
         Dim text As String = ""
         Select Case index
             Case 0
-                text = CType(StringTable.EmbeddedString183(), String)
+                text = StringTable.EmbeddedString183()
             Case 1
-                text = CType(StringTable.EmbeddedString184(), String)
+                text = StringTable.EmbeddedString184()
             Case 2
-                text = CType(StringTable.EmbeddedString185(), String)
+                text = StringTable.EmbeddedString185()
             Case 3
-                text = CType(StringTable.EmbeddedString186(), String)
+                text = StringTable.EmbeddedString186()
         End Select
         Return text
     End Function
@@ -114,10 +114,10 @@ Friend Class LicenseData
                 ' Seven bits allow only years 2010 to 2137, and anything outside that range
                 ' throws.
                 If Value < DEF_MIN_YEAR Then
-                    Throw New Exception(CType(StringTable.EmbeddedString180(), String))
+                    Throw New Exception(StringTable.EmbeddedString180())
                 End If
                 If Value > DEF_MIN_YEAR + DEF_YEAR_MASK Then
-                    Throw New Exception(CType(StringTable.EmbeddedString181(), String))
+                    Throw New Exception(StringTable.EmbeddedString181())
                 End If
 
                 REM 年のみの値に変換する
@@ -144,7 +144,7 @@ Friend Class LicenseData
             End Get
             Set(ByVal Value As Byte)
                 If ValidationMonth(Value) = False Then
-                    Throw New Exception(CType(StringTable.EmbeddedString179(), String))
+                    Throw New Exception(StringTable.EmbeddedString179())
                 End If
                 Dim Temp As UShort = Value
                 Temp = Temp << 7
@@ -171,7 +171,7 @@ Friend Class LicenseData
                 ' Only the 1 to 31 range is checked, so a day that does not exist in its month
                 ' is still accepted.
                 If ValidationDay(Value) = False Then
-                    Throw New Exception(CType(StringTable.EmbeddedString178(), String))
+                    Throw New Exception(StringTable.EmbeddedString178())
                 End If
                 Dim Temp As UShort = Value
                 Temp = Temp << 11

@@ -7,9 +7,8 @@ Partial Public Class LicenseForm
     ' NameLabel above two tabs, licence get and licence return. Each tab holds its two buttons, a
     ' split container (the licence grid above; the licence list and the information pane below) and
     ' a group (the application details; the return code).
-    ' The blocks from GetInfoHostPanel on, and the close, are the first commit's trace
-    ' (DesignerHelper, then ControlAccessors), statement by statement; the eleven controls before
-    ' them have no trace and are set directly, in the same way.
+    ' The blocks from GetInfoHostPanel on, and the close, go through DesignerHelper, then
+    ' ControlAccessors; the eleven controls before them are set directly, in the same way.
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
         Me._components = New System.ComponentModel.Container()

@@ -11,7 +11,7 @@ Public Class Form2
 
     Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Icon = AppResources.AppIcon
-        Me.Text = Me.Text.Replace(fonts.con_text, fonts.neu_text)
+        Me.Text = Me.Text.Replace(TitleVersion.Placeholder, TitleVersion.Value)
 
 
         LoadProxySettings()
@@ -34,22 +34,22 @@ Public Class Form2
         End If
     End Sub
 
-    ' Group 1 is kept where ProxySettingsForm keeps its proxy (host, scheme, excludedHosts,
-    ' autoConfigUrl); group 2 in the optional username, password, domain and description values.
+    ' Group 1 is kept where ProxySettingsForm keeps its proxy (host, port, userName, password); group
+    ' 2 in the optional host2, port2, userName2 and password2 values.
     Private Sub LoadProxySettings()
         ClsFunc.KeyPath = Options.MyHizokuIni
         With Proxy_status
-            ClsFunc.LoadSettings(.IsEnabled, .Host, .Scheme, .ExcludedHosts, .AutoConfigUrl, .AutoDetect, _
-                                 .Username, .Password, .Domain, .Description, .Mode)
+            ClsFunc.LoadSettings(.IsEnabled, .Host, .Port, .UserName, .Password, .UserAuth, _
+                                 .Host2, .Port2, .UserName2, .Password2, .Mode)
             ChkProxyUse.Checked = .IsEnabled
             TxtAddress.Text = .Host
-            TxtPort.Text = .Scheme
-            TxtUserName.Text = .ExcludedHosts
-            TxtPassword.Text = .AutoConfigUrl
-            TxtAddress2.Text = .Username
-            TxtPort2.Text = .Password
-            TxtUserName2.Text = .Domain
-            TxtPassword2.Text = .Description
+            TxtPort.Text = .Port
+            TxtUserName.Text = .UserName
+            TxtPassword.Text = .Password
+            TxtAddress2.Text = .Host2
+            TxtPort2.Text = .Port2
+            TxtUserName2.Text = .UserName2
+            TxtPassword2.Text = .Password2
         End With
         ChkProxyUse_CheckedChanged(ChkProxyUse, EventArgs.Empty)
     End Sub
@@ -68,7 +68,7 @@ Public Class Form2
             End If
         End If
 
-        ClsFunc.SaveSettings(ChkProxyUse.Checked, TxtAddress.Text, TxtPort.Text, TxtUserName.Text, TxtPassword.Text, Proxy_status.AutoDetect, _
+        ClsFunc.SaveSettings(ChkProxyUse.Checked, TxtAddress.Text, TxtPort.Text, TxtUserName.Text, TxtPassword.Text, Proxy_status.UserAuth, _
                              TxtAddress2.Text, TxtPort2.Text, TxtUserName2.Text, TxtPassword2.Text)
         MessageBox.Show(AppResources.velvimexDspProxyReStoreSucsess, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
     End Sub

@@ -72,9 +72,9 @@ End Module
 ''' <summary>
 ''' The placeholder in Form2's title and the text that replaces it.
 ''' </summary>
-Friend Module fonts
-    Friend ReadOnly con_text As String = "{Version}"
-    Friend ReadOnly Property neu_text() As String
+Friend Module TitleVersion
+    Friend ReadOnly Placeholder As String = "{Version}"
+    Friend ReadOnly Property Value() As String
         Get
             Return AppResources.LibVersion()
         End Get

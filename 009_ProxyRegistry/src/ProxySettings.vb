@@ -5,87 +5,80 @@ Imports System.Security.Cryptography
 Imports System.Text
 
 Public Class ProxySettings
-    Private cj As String
-    Private Const ck As String = "Expect100Continue"
+    Private _keyPath As String
+    Private Const Expect100Continue As String = "Expect100Continue"
 
     Public Property KeyPath() As String
         Get
-            Return cj
+            Return _keyPath
         End Get
         Set(ByVal value As String)
-            cj = value
+            _keyPath = value
         End Set
     End Property
 
-    Public Sub SaveSettings(ByVal enabled As Boolean, ByVal host As String, ByVal scheme As String, ByVal excludedHosts As String, ByVal autoConfigUrl As String, ByVal autoDetect As Boolean _
-                  , Optional ByVal username As String = "" _
-                  , Optional ByVal password As String = "" _
-                  , Optional ByVal domain As String = "" _
-                  , Optional ByVal description As String = "")
+    Public Sub SaveSettings(ByVal enabled As Boolean, ByVal host As String, ByVal port As String, ByVal userName As String, ByVal password As String, ByVal userAuth As Boolean _
+                  , Optional ByVal host2 As String = "" _
+                  , Optional ByVal port2 As String = "" _
+                  , Optional ByVal userName2 As String = "" _
+                  , Optional ByVal password2 As String = "")
 
-        Dim o As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(KeyPath)
+        Dim key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(KeyPath)
         Try
-            o.SetValue(Strings2.ip(), CInt(enabled), RegistryValueKind.DWord)
-            o.SetValue(Strings2.iq(), CStr(host), RegistryValueKind.String)
-            o.SetValue(Strings2.ir(), CStr(scheme), RegistryValueKind.String)
-            o.SetValue(Strings2.it(), CStr(excludedHosts), RegistryValueKind.String)
-            ' ProxySettingsForm and Form2 pass their password box here, so it is kept encrypted for the user.
-            o.SetValue(Strings2.iu(), Protect(autoConfigUrl), RegistryValueKind.Binary)
-            o.SetValue(Strings2.iv(), CInt(autoDetect), RegistryValueKind.DWord)
+            key.SetValue(Strings2.ip(), CInt(enabled), RegistryValueKind.DWord)
+            key.SetValue(Strings2.iq(), host, RegistryValueKind.String)
+            key.SetValue(Strings2.ir(), port, RegistryValueKind.String)
+            key.SetValue(Strings2.it(), userName, RegistryValueKind.String)
+            key.SetValue(Strings2.iu(), Protect(password), RegistryValueKind.Binary)
+            key.SetValue(Strings2.iv(), CInt(userAuth), RegistryValueKind.DWord)
 
-            If username = "" Then
+            If host2 = "" Then
                 Try
-                    o.DeleteValue(Strings2.iw(), False)
-                    o.DeleteValue(Strings2.ix(), False)
-                    o.DeleteValue(Strings2.iy(), False)
-                    o.DeleteValue(Strings2.iz(), False)
-                    o.DeleteValue(Strings2.io(), False)
+                    key.DeleteValue(Strings2.iw(), False)
+                    key.DeleteValue(Strings2.ix(), False)
+                    key.DeleteValue(Strings2.iy(), False)
+                    key.DeleteValue(Strings2.iz(), False)
+                    key.DeleteValue(Strings2.io(), False)
                 Catch ex As Exception
                 End Try
             Else
-                o.SetValue(Strings2.iw(), CStr(username), RegistryValueKind.String)
-                o.SetValue(Strings2.ix(), Protect(password), RegistryValueKind.Binary)
-                o.SetValue(Strings2.iy(), CStr(domain), RegistryValueKind.String)
-                o.SetValue(Strings2.iz(), CStr(description), RegistryValueKind.String)
+                key.SetValue(Strings2.iw(), host2, RegistryValueKind.String)
+                key.SetValue(Strings2.ix(), Protect(port2), RegistryValueKind.Binary)
+                key.SetValue(Strings2.iy(), userName2, RegistryValueKind.String)
+                key.SetValue(Strings2.iz(), password2, RegistryValueKind.String)
             End If
         Finally
-            If Not o Is Nothing Then o.Dispose()
+            If Not key Is Nothing Then key.Dispose()
         End Try
     End Sub
 
-    Public Sub LoadSettings(ByRef enabled As Boolean, ByRef host As String, ByRef scheme As String, _
-                  ByRef excludedHosts As String, ByRef autoConfigUrl As String, ByRef autoDetect As Boolean, _
-                  Optional ByRef username As String = "", _
-                  Optional ByRef password As String = "", _
-                  Optional ByRef domain As String = "", _
-                  Optional ByRef description As String = "", _
+    Public Sub LoadSettings(ByRef enabled As Boolean, ByRef host As String, ByRef port As String, _
+                  ByRef userName As String, ByRef password As String, ByRef userAuth As Boolean, _
+                  Optional ByRef host2 As String = "", _
+                  Optional ByRef port2 As String = "", _
+                  Optional ByRef userName2 As String = "", _
+                  Optional ByRef password2 As String = "", _
                   Optional ByRef mode As Integer = 0)
 
-        Dim subkey As String
-        Dim subkeyNames As String()
-
-        Dim o As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser
-        Dim key As RegistryKey = o.OpenSubKey(KeyPath, True)
+        Dim currentUser As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser
+        Dim key As RegistryKey = currentUser.OpenSubKey(KeyPath, True)
 
         If key Is Nothing Then
-            key = o.CreateSubKey(KeyPath)
+            key = currentUser.CreateSubKey(KeyPath)
         End If
 
         enabled = CBool(key.GetValue(Strings2.ip()))
         host = CStr(key.GetValue(Strings2.iq()))
-        scheme = CStr(key.GetValue(Strings2.ir()))
-        excludedHosts = CStr(key.GetValue(Strings2.it()))
-        autoConfigUrl = Unprotect(key.GetValue(Strings2.iu()))
-        autoDetect = CBool(key.GetValue(Strings2.iv()))
-        username = CStr(key.GetValue(Strings2.iw()))
-        password = Unprotect(key.GetValue(Strings2.ix()))
-        domain = CStr(key.GetValue(Strings2.iy()))
-        description = CStr(key.GetValue(Strings2.iz()))
+        port = CStr(key.GetValue(Strings2.ir()))
+        userName = CStr(key.GetValue(Strings2.it()))
+        password = Unprotect(key.GetValue(Strings2.iu()))
+        userAuth = CBool(key.GetValue(Strings2.iv()))
+        host2 = CStr(key.GetValue(Strings2.iw()))
+        port2 = Unprotect(key.GetValue(Strings2.ix()))
+        userName2 = CStr(key.GetValue(Strings2.iy()))
+        password2 = CStr(key.GetValue(Strings2.iz()))
         mode = CInt(key.GetValue(Strings2.io()))
 
-        subkeyNames = key.GetSubKeyNames()
-        For Each subkey In subkeyNames
-        Next subkey
         key.Close()
 
 
@@ -100,20 +93,20 @@ Public Class ProxySettings
                 value = 1
         End Select
 
-        Dim o As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(KeyPath) ' Trots dubbele Add op SubKey blijft deze keurig gevuld bij elke add, ze blijft dus bestaan
+        Dim key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(KeyPath) ' Trots dubbele Add op SubKey blijft deze keurig gevuld bij elke add, ze blijft dus bestaan
         Try
-            o.SetValue(Strings2.io(), value, RegistryValueKind.DWord)
+            key.SetValue(Strings2.io(), value, RegistryValueKind.DWord)
         Finally
-            If Not o Is Nothing Then o.Dispose()
+            If Not key Is Nothing Then key.Dispose()
         End Try
     End Sub
 
     Public Function IsUnset() As Boolean
-        Dim o As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser
-        Dim key As RegistryKey = o.OpenSubKey(KeyPath, True)
+        Dim currentUser As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser
+        Dim key As RegistryKey = currentUser.OpenSubKey(KeyPath, True)
 
         If key Is Nothing Then
-            key = o.CreateSubKey(KeyPath)
+            key = currentUser.CreateSubKey(KeyPath)
         End If
 
         IsUnset = False
@@ -128,11 +121,11 @@ Public Class ProxySettings
     End Function
 
     Public Sub SetToggle(ByVal toggle As Boolean)
-        Dim o As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(KeyPath) ' Trots dubbele Add op SubKey blijft deze keurig gevuld bij elke add, ze blijft dus bestaan
+        Dim key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(KeyPath) ' Trots dubbele Add op SubKey blijft deze keurig gevuld bij elke add, ze blijft dus bestaan
         Try
-            o.SetValue(Strings2.im(), CInt(toggle), RegistryValueKind.DWord)
+            key.SetValue(Strings2.im(), CInt(toggle), RegistryValueKind.DWord)
         Finally
-            If Not o Is Nothing Then o.Dispose()
+            If Not key Is Nothing Then key.Dispose()
         End Try
     End Sub
 
@@ -152,14 +145,14 @@ Public Class ProxySettings
 
         Friend IsEnabled As Boolean
         Friend Host As String
-        Friend Scheme As String
-        Friend ExcludedHosts As String
-        Friend AutoConfigUrl As String
-        Friend AutoDetect As Boolean
-        Friend Username As String
+        Friend Port As String
+        Friend UserName As String
         Friend Password As String
-        Friend Domain As String
-        Friend Description As String
+        Friend UserAuth As Boolean
+        Friend Host2 As String
+        Friend Port2 As String
+        Friend UserName2 As String
+        Friend Password2 As String
         Friend Mode As Integer
     End Structure
 

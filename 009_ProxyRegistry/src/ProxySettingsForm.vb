@@ -17,14 +17,12 @@ Public Class ProxySettingsForm
     '離れ際の処理
     Private Sub ProxySetForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
 
-        ' Scheme, ExcludedHosts and AutoConfigUrl hold port, user name and password, and AutoDetect
-        ' holds ChkUserAuth, as loaded in MyDspSet.
         If (MyOldSetting.IsEnabled <> Me.ChkProxyUse.Checked _
             Or MyOldSetting.Host <> Me.TxtAddress.Text _
-            Or MyOldSetting.Scheme <> Me.TxtPort.Text _
-            Or MyOldSetting.ExcludedHosts <> Me.TxtUserName.Text _
-            Or MyOldSetting.AutoConfigUrl <> Me.TxtPassword.Text _
-            Or MyOldSetting.AutoDetect <> Me.ChkUserAuth.Checked) _
+            Or MyOldSetting.Port <> Me.TxtPort.Text _
+            Or MyOldSetting.UserName <> Me.TxtUserName.Text _
+            Or MyOldSetting.Password <> Me.TxtPassword.Text _
+            Or MyOldSetting.UserAuth <> Me.ChkUserAuth.Checked) _
             AndAlso MessageBox.Show(AppResources.velvimexDspProxyCancel, Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
             ' Answering No keeps the form open; with no changes the question is never shown.
             e.Cancel = True
@@ -57,10 +55,10 @@ Public Class ProxySettingsForm
         ' Refreshing the baseline after saving stops FormClosing from asking about values already
         ' stored.
         MyOldSetting.Host = Me.TxtAddress.Text
-        MyOldSetting.Scheme = Me.TxtPort.Text
-        MyOldSetting.ExcludedHosts = Me.TxtUserName.Text
-        MyOldSetting.AutoConfigUrl = Me.TxtPassword.Text
-        MyOldSetting.AutoDetect = Me.ChkUserAuth.Checked
+        MyOldSetting.Port = Me.TxtPort.Text
+        MyOldSetting.UserName = Me.TxtUserName.Text
+        MyOldSetting.Password = Me.TxtPassword.Text
+        MyOldSetting.UserAuth = Me.ChkUserAuth.Checked
 
     End Sub
 
@@ -114,18 +112,18 @@ Public Class ProxySettingsForm
 
         MyProxyINI.KeyPath = Options.MyHizokuIni '実装物の初期化
 
-        Call MyProxyINI.LoadSettings(MyOldSetting.IsEnabled, MyOldSetting.Host, MyOldSetting.Scheme, _
-                                     MyOldSetting.ExcludedHosts, MyOldSetting.AutoConfigUrl, MyOldSetting.AutoDetect, _
+        Call MyProxyINI.LoadSettings(MyOldSetting.IsEnabled, MyOldSetting.Host, MyOldSetting.Port, _
+                                     MyOldSetting.UserName, MyOldSetting.Password, MyOldSetting.UserAuth, _
                                      "", "", "", "", 0)
         ' This fires ChkProxyUse_CheckedChanged only when the value changes; the explicit state
         ' block below covers the unchanged case.
         Me.ChkProxyUse.Checked = MyOldSetting.IsEnabled                  ' 設定
         Me.TxtAddress.Text = MyOldSetting.Host                           ' サーバー
-        Me.TxtPort.Text = MyOldSetting.Scheme                            ' ポート
-        Me.TxtUserName.Text = MyOldSetting.ExcludedHosts                 ' ユーザー名
-        Me.TxtPassword.Text = MyOldSetting.AutoConfigUrl                 ' パスワード
+        Me.TxtPort.Text = MyOldSetting.Port                              ' ポート
+        Me.TxtUserName.Text = MyOldSetting.UserName                      ' ユーザー名
+        Me.TxtPassword.Text = MyOldSetting.Password                      ' パスワード
         Call ProxySetAreaStateSet(Me.ChkProxyUse.Checked)
-        Me.ChkUserAuth.Checked = MyOldSetting.AutoDetect                 ' 認証
+        Me.ChkUserAuth.Checked = MyOldSetting.UserAuth                   ' 認証
         ' Setting ChkUserAuth.Checked just above fires ChkUserAuth_CheckedChanged, which enables
         ' the login fields even with the proxy off, so this block applies the final enabled states
         ' afterwards.

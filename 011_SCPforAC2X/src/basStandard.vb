@@ -59,7 +59,7 @@ Module basStandard
         If GetScrollRange(hWnd, SBS_VERT, ulScrollMin, ulScrollMax) = False Then
             IsScrollBarEnd = True
         Else
-            If GetScrollPos(hWnd, 1) + iLcount - 1 >= ulScrollMax Then
+            If GetScrollPos(hWnd, SBS_VERT) + iLcount - 1 >= ulScrollMax Then
                 IsScrollBarEnd = True
             Else
                 IsScrollBarEnd = False

@@ -5,7 +5,6 @@ using Microsoft.VisualBasic.CompilerServices;
 
 namespace uninstall;
 
-[StandardModule]
 internal static class basDefine
 {
     [DllImport("kernel32", EntryPoint = "OpenProcess", ExactSpelling = true, CharSet = CharSet.Ansi, SetLastError = true)]
@@ -47,13 +46,10 @@ internal static class basDefine
 
     public static string strGetIniParameter(ref string strIniFileName, ref string strSectionName, ref string strKeyName)
     {
-        int intRet;
-        int intDummy;
         // 256-character buffer; longer values are cut off by GetPrivateProfileString.
         string strTmp = new string('\0', 256);
-        intDummy = Strings.Len(strTmp);
         string strDefault = "";
-        intRet = GetPrivateProfileString(ref strSectionName, ref strKeyName, ref strDefault, ref strTmp, intDummy, ref strIniFileName);
+        GetPrivateProfileString(ref strSectionName, ref strKeyName, ref strDefault, ref strTmp, Strings.Len(strTmp), ref strIniFileName);
         // The buffer comes back NUL-padded; keep only the text before the first NUL. If no NUL
         // remains (a 255-character value fills the buffer), InStr gives 0 and Left gets -1, which
         // throws.
@@ -66,12 +62,9 @@ internal static class basDefine
         bool blnResult = false;
         try
         {
-            int intRet;
-            int intDummy;
             string strTmp = new string('\0', 256);
-            intDummy = Strings.Len(strTmp);
             string strDefault = "";
-            intRet = GetPrivateProfileString(ref strSectionName, ref strKeyName, ref strDefault, ref strTmp, intDummy, ref strIniFileName);
+            GetPrivateProfileString(ref strSectionName, ref strKeyName, ref strDefault, ref strTmp, Strings.Len(strTmp), ref strIniFileName);
             strTmp = Strings.Left(strTmp, Strings.InStr(1, strTmp, "\0", CompareMethod.Binary) - 1);
             // Conversions.ToBoolean accepts "True"/"False" and numeric text; anything else,
             // including a missing key (empty string), throws and is swallowed, so the result stays
@@ -172,7 +165,7 @@ internal static class basDefine
             {
                 // FinalReleaseComObject drops every reference the runtime holds, so the object
                 // must not be used through any other variable afterwards.
-                int intRet = Marshal.FinalReleaseComObject(objCom);
+                Marshal.FinalReleaseComObject(objCom);
             }
         }
         finally

@@ -143,9 +143,8 @@ Public Class frmMain
             Dim prc = System.Diagnostics.Process.Start(si)
             Application.DoEvents()
             prc.WaitForExit()
-            Dim exitCode As Integer = prc.ExitCode
         Catch ex As Win32Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
 
 

@@ -83,8 +83,8 @@ Public Class frmMain
 
         ' Argument 0 is the install folder and argument 1 is parsed by CBool as the install flag.
         ' If either is missing, an exception is thrown here.
-        strInstallPath = Trim(My.Application.CommandLineArgs(0).ToString)
-        Dim blnInstall As Boolean = CBool(My.Application.CommandLineArgs(1).ToString)
+        strInstallPath = Trim(My.Application.CommandLineArgs(0))
+        Dim blnInstall As Boolean = CBool(My.Application.CommandLineArgs(1))
 
         lngExitCode = 2
         ' アンインストール処理
@@ -231,8 +231,8 @@ Public Class frmMain
         If strArr1.Length = 3 And strArr2.Length = 3 Then
             ' The parts are weighted by 1000, so 2.10.3 gives 2010003. The order is only correct
             ' while each part stays below 1000.
-            Dim lng1 As Double = CDbl(Val(strArr1(0))) * 1000000 + CDbl(Val(strArr1(1))) * 1000 + CDbl(Val(strArr1(2)))
-            Dim lng2 As Double = CDbl(Val(strArr2(0))) * 1000000 + CDbl(Val(strArr2(1))) * 1000 + CDbl(Val(strArr2(2)))
+            Dim lng1 As Double = Val(strArr1(0)) * 1000000 + Val(strArr1(1)) * 1000 + Val(strArr1(2))
+            Dim lng2 As Double = Val(strArr2(0)) * 1000000 + Val(strArr2(1)) * 1000 + Val(strArr2(2))
             If lng1 <= lng2 Then
                 Return False
             End If

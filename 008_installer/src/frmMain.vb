@@ -236,7 +236,7 @@ Public Class frmMain
             End Using
 
         Catch ex As System.ComponentModel.Win32Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
             Me.Enabled = True
             Return False
         Finally
@@ -366,7 +366,7 @@ Public Class frmMain
             End Using
 
         Catch ex As System.ComponentModel.Win32Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
             Me.Enabled = True
             Exit Sub
         End Try

@@ -128,9 +128,9 @@ End Module
 
 ''' <summary>
 ''' Where the licence server is (I and j: server URLs 1 and 2 of the application config's
-''' appSettings ServerUrl1 and ServerUrl2; M: the build tag), and the reversible encoding that
-''' SecretEntry stores its values with: the bytes are mixed with the key PasswordMode &amp; Password
-''' and written as Base64.
+''' appSettings ServerUrl1 and ServerUrl2), the build tag (the library's version), and the
+''' reversible encoding that SecretEntry stores its values with: the bytes are mixed with the key
+''' PasswordMode &amp; Password and written as Base64.
 ''' </summary>
 Friend Class D
     Friend Shared ReadOnly Property I As String
@@ -143,7 +143,7 @@ Friend Class D
             Return Configuration.ConfigurationManager.AppSettings("ServerUrl2")
         End Get
     End Property
-    Friend Shared ReadOnly Property M As String
+    Friend Shared ReadOnly Property BuildTag As String
         Get
             Return Reflection.Assembly.GetExecutingAssembly().GetName().Version.ToString()
         End Get

@@ -30,18 +30,18 @@ Friend Class LicenseData
     REM オプション情報リスト
     Friend Options As New List(Of ServerIfCommon.Option)
 
-    Private sCommonStringRes As String = ""
-    Private sOptionMasterFileName As String = ""
+    Private sLicenceMasterDbSystemCode As String = ""
+    Private sLicenceMasterFileName As String = ""
 
     ''' <summary>
     ''' There is no parameterless constructor, so both master file strings must be supplied when
     ''' the object is created.
     ''' </summary>
-    Friend Sub New(ByVal LicenceMasterDbSystemCodeFF As String, ByVal LicenceMasterFileNameFF As String)
+    Friend Sub New(ByVal LicenceMasterDbSystemCode As String, ByVal LicenceMasterFileName As String)
 
         REM マスタファイルのファイル名・パスをセットする
-        sCommonStringRes = LicenceMasterDbSystemCodeFF
-        sOptionMasterFileName = LicenceMasterFileNameFF
+        sLicenceMasterDbSystemCode = LicenceMasterDbSystemCode
+        sLicenceMasterFileName = LicenceMasterFileName
 
     End Sub
 

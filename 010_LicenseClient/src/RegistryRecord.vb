@@ -24,7 +24,7 @@ Partial Friend Class RegistryRecord
 
     Friend ReadOnly Property BuildTag() As String
         Get
-            Return d.M
+            Return D.BuildTag
         End Get
     End Property
 
